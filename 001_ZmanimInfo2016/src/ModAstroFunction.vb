@@ -14,6 +14,7 @@ Public Module ModAstroFunction
     Const MonthdaysNum = 29.53059413580247
     Public dtTemp As New DataTable
     Public SelMoladotTimeMode As String = Hef_Fixed
+    Public Return_Midnight_If_No_Setting As Boolean
 
     Public Function MoladotTimeHef(Jd As Double, MoladotTimeMode As String) As Double
         Dim Nh As Double, nMinuteDif As Single

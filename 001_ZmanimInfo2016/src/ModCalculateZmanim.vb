@@ -50,6 +50,13 @@ Public Module ModCalculateZmanim
     Private Last_LocationProperties As CSS.PlaceProperties
     Public ZmanimTableChangedDll As Boolean
     Public SelBaseTime As CSS.BaseTime
+    Public UTtimeArr() As Double
+    Public myDllClock As Byte
+    Public ShowMsgBox As Boolean = True
+    Public ShortTimeString As Boolean
+    Public Special_altitude_Sunrise_Sunset As Boolean
+    Public Consider_Sun_Distance As Boolean
+    Public דוד_סופר As Boolean
 
     ''' <summary>
     ''' Looks up a published sunrise or sunset time for TP's Hebrew date. The resource key is the
@@ -252,10 +259,8 @@ Public Module ModCalculateZmanim
                              dtLocations As DataTable,
                              Optional Sel_Zman As Short = -1)
             Try
+                ReDim Preserve UTtimeArr(dtZmanim.Rows.Count - 1)
                 If Not Password_Is_True Then Exit Sub
-                If Sel_Zman = -1 Then
-                    Dim Zmanimcount As Short = dtZmanim.Rows.Count - 1
-                End If
 
 
                 Dim MasterJDCivilDate As Short
@@ -882,7 +887,7 @@ Public Module ModCalculateZmanim
                         NJDTLD(JD, TP.nTimeZone, TP.nSummer, Y, M, D, HourOfDay)
                         ZeroTime = .Num / 60
                         LDTNJD(JDHour144, TP.nTimeZone, TP.nSummer, Y, M, D, ZeroTime)
-                        If myDllClock = TimeMode_Is.Auto_Summer Then
+                        If myDllClock = cClock.Auto Then
                             TP.nSummer = AutoSummerTime(JDHour144, TP)
                         Else
                             TP.nSummer = myDllClock
@@ -1030,7 +1035,7 @@ Public Module ModCalculateZmanim
                     NJDTLD(JD, TP.nTimeZone, TP.nSummer, Y, M, D, HourOfDay)
                     ZeroTime = .MaxTimeSeconds / 3600
                     LDTNJD(JDHour144, TP.nTimeZone, TP.nSummer, Y, M, D, ZeroTime)
-                    If myDllClock = TimeMode_Is.Auto_Summer Then
+                    If myDllClock = cClock.Auto Then
                         TP.nSummer = AutoSummerTime(JDHour144, TP)
                     Else
                         TP.nSummer = myDllClock

@@ -2009,6 +2009,7 @@ L0:
             Try
                 Dim tfs As New FileStream(FileName, FileMode.Create, FileAccess.Write)
                 Dim tr As New StreamWriter(tfs)
+                tr.NewLine = vbCrLf
                 tr.WriteLine(Str)
                 tr.Close()
                 tfs.Close()

@@ -452,7 +452,7 @@ CheckLoop:
         End If
         ' NJDTHD gets the following day, so the holiday test looks at the day after the candidate.
         Call NJDTHD(hefmolad + 1, TP.nTimeZone, TP.nSummer, NDa, NMo, NSo, GrHBe)
-        If ModChangesFunctions.Hag(NDa, NMo, NSo, ModCivilDate.IsChool(TP)) = "חג" Then
+        If ModHebDate.Chag(NDa, NMo, NSo, ModCivilDate.IsChool(TP)) = "חג" Then
             hefmolad = hefmolad + 1
             AddChag = True
         End If
@@ -524,7 +524,7 @@ CheckLoop:
         End If
 
         Call NJDTHD(hefmolad + 1, TP.nTimeZone, TP.nSummer, NDa, NMo, NSo, GrHBe)
-        If ModChangesFunctions.Hag(NDa, NMo, NSo, ModCivilDate.IsChool(TP)) = "חג" Then
+        If ModHebDate.Chag(NDa, NMo, NSo, ModCivilDate.IsChool(TP)) = "חג" Then
             hefmolad = hefmolad + 1
             AddChag = True
         End If

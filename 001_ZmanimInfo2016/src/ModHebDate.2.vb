@@ -12,7 +12,7 @@ Partial Public Module ModHebDate
 
     Public Const Nusach_Ashkanz As String = "אשכנז"
 
-    Private JdFirstDayOfYear() As Int32
+    Private JdFirstDayOfYear(7000) As Int32
 
     Friend Function Keriah_Pereq_Pasuq(MyHebDate As Hebrew_Date, Chool As Boolean, TimeZone As Single, Eng As Boolean, selMookafin As Boolean) As DataTable
         ' MyHebDate is the given date, Chool is True if Outside Of Israel, TimeZone is the given location's timezone
@@ -382,6 +382,35 @@ Partial Public Module ModHebDate
         Else
             YearDaysCount = 384 + Siman_Year(Hyear)
         End If
+    End Function
+
+    Public Function IsLeap(ByVal Hy As Short) As Boolean
+        ' Years 3, 6, 8, 11, 14, 17 and 19 of the 19-year cycle have 13 months.
+        Return ((7 * Hy + 1) Mod 19) < 7
+    End Function
+
+    Public Function Siman_Year(ByVal Hy As Short) As Short
+        ' -1 deficient, 0 regular, +1 complete: the year's length from its own 1 Tishrei to the next,
+        ' less 354 (384 in a leap year).
+        If IsLeap(Hy) Then Return DayOfTishrei1(Hy + 1) - DayOfTishrei1(Hy) - 384
+        Return DayOfTishrei1(Hy + 1) - DayOfTishrei1(Hy) - 354
+    End Function
+
+    Private Function DayOfTishrei1(ByVal Hy As Integer) As Long
+        ' The molad of Tishrei in parts (1080 an hour, 25920 a day), counted from BaHaRaD (day 2, 5 h 204 p),
+        ' a month being 29 d 12 h 793 p; then the postponements. Day Mod 7: 0 Sunday ... 6 Saturday.
+        Dim Parts As Long = 31524 + CLng((235 * Hy - 234) \ 19) * 765433
+        Dim Day As Long = Parts \ 25920
+        Dim P As Long = Parts Mod 25920
+        If P >= 18 * 1080 Then
+            Day += 1
+        ElseIf Day Mod 7 = 2 And P >= 9 * 1080 + 204 And Not IsLeap(Hy) Then
+            Day += 2
+        ElseIf Day Mod 7 = 1 And P >= 15 * 1080 + 589 And IsLeap(Hy - 1) Then
+            Day += 1
+        End If
+        If Day Mod 7 = 0 Or Day Mod 7 = 3 Or Day Mod 7 = 5 Then Day += 1
+        Return Day
     End Function
 
     Public Function HebMonthDaysCount(Hyear As Int16, Hmonth As Int16) As Int16

@@ -111,11 +111,15 @@ Partial Public Module ModHebDate
         Hrs = HebDate.Hours
 
     End Sub
+    Public Sub HDTNJD(ByRef JD As Double, ByVal TimeZone As Double, ByVal Summer As Double, ByVal Hy As Short, ByVal Hm As Short, ByVal Hd As Short, ByVal Hrs As Double)
+        ' The inverse of NJDTHD: a local Hebrew date and hour to a UT Julian day.
+        JD = HebDateToJd(HebrewDate(Hy, Hm, Hd, Hrs), TimeZone + Summer)
+    End Sub
     ''' <summary>
     ''' Inverse of JdToHebDate: Hours 12 with TimeZone 0 gives a whole day number. Years outside
     ''' 0..7000 return 0, which callers must treat as failure.
     ''' </summary>
-    Function HebDateToJd(ByVal HebDate As Hebrew_Date, ByVal TimeZone As Single) As Double
+    Function HebDateToJd(ByVal HebDate As Hebrew_Date, Optional ByVal TimeZone As Single = 0) As Double
         If JdFirstDayOfYear(1) = 0 Then SetJdFirstDayOfYear()
 
         If HebDate.Year > 7000 Or HebDate.Year < 0 Then
@@ -152,7 +156,7 @@ Partial Public Module ModHebDate
     End Function
 
     Public Function HdateToDate(ByVal Hy As Short, ByVal Hm As Short, ByVal Hd As Short, ByVal TP As PlaceProperties) As Date
-        Return NjdToDateTime(HdateToJd(Hy, Hm, Hd, 12, TP), TP)
+        Return JdToDate(HdateToJd(Hy, Hm, Hd, 12, TP), TP.nTimeZone + TP.nSummer)
     End Function
     ''' <summary>
     ''' CInt rounds to the nearest whole number, halves to even, so any fraction of a day is lost.
@@ -200,7 +204,7 @@ Partial Public Module ModHebDate
 
     End Function
 
-    Function HebrewDate(ByVal Hy As Short, ByVal Hm As Short, ByVal Hd As Short, ByVal Hrs As Double) As Hebrew_Date
+    Function HebrewDate(ByVal Hy As Short, ByVal Hm As Short, ByVal Hd As Short, Optional ByVal Hrs As Double = 12) As Hebrew_Date
         Dim Hebj1 As Hebrew_Date
         With Hebj1
             .Year = Hy
@@ -327,7 +331,7 @@ Partial Public Module ModHebDate
         I = dvDescriptionDictionary.Find(Str)
         Dim K As String = dvDescriptionDictionary.Sort
 
-        If I > 0 Then
+        If I >= 0 Then
             Select Case SelLanguage
                 Case 1
                     T = dvDescriptionDictionary(I)("Hebrew").ToString.Trim
@@ -792,4 +796,25 @@ Partial Public Module ModHebDate
 
 #End Region
 
+    Public Function MonthNameToNum(MonthName As String) As String
+        ' "מר" is removed anywhere in the name, so "מרחשוון" becomes "חשוון" and maps to "02A".
+        MonthName = MonthName.Replace("'", "") : MonthName = MonthName.Replace("׳", "") : MonthName = MonthName.Replace("מר", "")
+        Select Case MonthName.Trim
+            Case "תשרי" : Return "01A"
+            Case "חשוון", "חשון" : Return "02A"
+            Case "כסלו", "כסליו" : Return "03A"
+            Case "טבת" : Return "04A"
+            Case "שבט" : Return "05A"
+            Case "אדר" : Return "06A"
+            Case "אדר א" : Return "06B"
+            Case "אדר ב" : Return "06C"
+            Case "ניסן" : Return "07A"
+            Case "אייר" : Return "08A"
+            Case "סיון", "סיוון" : Return "09A"
+            Case "תמוז" : Return "10A"
+            Case "מנחם אב", "אב" : Return "11A"
+            Case "אלול" : Return "12A"
+            Case Else : Return MonthName.Trim
+        End Select
+    End Function
 End Module

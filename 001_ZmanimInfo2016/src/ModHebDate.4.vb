@@ -607,4 +607,27 @@ Partial Public Module ModHebDate
         Return StringsFunctions.ArcGim(OtiyotHayom(Hdate, Wd)).ToString()
     End Function
 
+    Public Function משיב_הרוח(ByVal Hy As Short, ByVal Hm As Short, ByVal Hd As Short, ByVal Nusach As String, ByVal Chool As Boolean) As String
+        If IsLeap(Hy) And Hm > 6 Then Hm = Hm - 1
+        ' From Musaf of Shemini Atzeret to Musaf of the first day of Pesach.
+        If Hm * 100 + Hd >= 122 And Hm * 100 + Hd <= 715 Then Return "משיב הרוח"
+        If Chool And Nusach = Nusach_Ashkanz Then Return ""
+        Return "מוריד הטל"
+    End Function
+
+    Public Function שאילת_גשמים(ByVal Hy As Short, ByVal Hm As Short, ByVal Hd As Short, ByVal Hours As Double, ByVal Chool As Boolean) As Boolean
+        ' Hm is in 12-month numbering (Nisan = 7). From Maariv (18 h) a date counts as the next day.
+        Dim Key As Integer = Hm * 100 + Hd
+        If Hours >= 18 Then Key = Key + 1
+        ' In Israel from 7 Cheshvan; abroad from day 60 after the Tishrei tekufa of Shmuel, the tekufa
+        ' being day 1 (its day taken in Jerusalem time, 2 h, and starting at 18 h, hence 8 h). Both until
+        ' 14 Nisan.
+        Dim FirstKey As Integer = 207
+        If Chool Then
+            Dim Day60 As Hebrew_Date = JdToHebDate(Int(TkufatShemuel(Hy, 0) + 0.5 + 8 / 24) + 59, 0)
+            FirstKey = Day60.Month * 100 + Day60.Day
+        End If
+        Return Key >= FirstKey And Key <= 714
+    End Function
+
 End Module

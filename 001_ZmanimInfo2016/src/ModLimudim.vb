@@ -19,7 +19,7 @@ Public Module ModLimudim
         NJDTLD(JD, Tp.nTimeZone, Tp.nSummer, Y, M, D, SH)
         ' Rebuilds the Julian day from the local calendar date at hour 12, so the portion changes
         ' with the local date rather than with the instant passed in.
-        LDTNJD(JDNow, , , Y, M, D, 12)
+        LDTNJD(JDNow, 0, 0, Y, M, D, 12)
         If (Y * 1000 + M * 100 + D) < 2022220 Then Return "לא נהג"
         If dtDirshu_Daf_Yomi_BaHalacha Is Nothing Then
             dtDirshu_Daf_Yomi_BaHalacha = ConvertStringToDataTable_WithTab(My.Resources.res_Fixed_Texts_Dll.Dirshu_Daf_Yomi_Bahalcha)
@@ -40,7 +40,7 @@ Public Module ModLimudim
         Dim JDStart, n As Double
         Dim SS As String = ""
         NJDTLD(JD, Tp.nTimeZone, Tp.nSummer, Y, M, D, SH)
-        LDTNJD(JDNow, , , Y, M, D, 0)
+        LDTNJD(JDNow, 0, 0, Y, M, D, 0)
         If (Y * 1000 + M * 100 + D) < 2016710 Then Return "לא נהג"
         ' Any failure inside is swallowed, and whatever SS holds, usually empty, is returned.
         Try
@@ -720,7 +720,7 @@ Public Module ModLimudim
         End If
 
         NJDTLD(JD, TimeZone, 0, YY, MM, DD, SH)
-        LDTNJD(JDNow, , , YY, MM, DD)
+        LDTNJD(JDNow, 0, 0, YY, MM, DD, 12)
         JD0 = HebDateToJd(HebrewDate(5765, 1, 21))
         ' Two mishnayot a day, so the cycle is half the total count in days. A remainder of 0 or
         ' below is moved to the top, giving 1 .. total/2.
@@ -763,7 +763,7 @@ Public Module ModLimudim
         Dim yy, mm, dd As Int16, sh As Single
         NJDTLD(jd, tp.nTimeZone, tp.nSummer, yy, mm, dd, sh)
         ' jd is rebuilt from its local date before the comparison.
-        LDTNJD(jd, , , yy, mm, dd)
+        LDTNJD(jd, 0, 0, yy, mm, dd, 12)
         Dim Shabat_jd As Double = JD0
         If jd < JD0 Then Return "לא חושב"
         Dim I As Int32, OK As Boolean
@@ -1015,7 +1015,7 @@ Public Module ModLimudim
         DD = JdToDay(JD, TP.nSummer + TP.nTimeZone)
         ' Hebrew date of the weekday-7 day ending this week.
         NJDTHD(JD + 7 - DD, TP.nTimeZone, TP.nSummer, Yy, MM, HD.Day, SH)
-        If Chag(Yy, MM, MM, IsChool(TP)) = "Hag" Then JD += 7
+        If Chag(Yy, MM, HD.Day, IsChool(TP)) = "חג" Then JD += 7
         ' Weekday 1 gets the first-portion label and weekday 7 the seventh; 2–6 use the weekday
         ' name. Only this label reaches the result.
         Select Case DD
@@ -1047,7 +1047,7 @@ Public Module ModLimudim
         Dim HD As Hebrew_Date
         DD = JdToDay(JD)
         NJDTHD(JD + 7 - DD, 0, 0, Yy, MM, HD.Day, SH)
-        If Chag(Yy, MM, MM, Chool) = "Hag" Then JD += 7
+        If Chag(Yy, MM, HD.Day, Chool) = "חג" Then JD += 7
         Select Case DD
             Case 2 To 6
                 SS = WeekDayNameLang(DD, 1)
@@ -1074,7 +1074,7 @@ Public Module ModLimudim
         Dim HD As Hebrew_Date
         DD = JdToDay(JD)
         NJDTHD(JD + 7 - DD, 0, 0, Yy, MM, HD.Day, SH)
-        If Chag(Yy, MM, MM, Chool) = "Hag" Then JD += 7
+        If Chag(Yy, MM, HD.Day, Chool) = "חג" Then JD += 7
         Select Case DD
             Case 2 To 6
                 SS = WeekDayNameLang(DD, 1)
@@ -1132,7 +1132,7 @@ Public Module ModLimudim
 
         Dim Y As Int16, M As Int16, D As Int16, SH As Single, JDNow As Double
         NJDTLD(JD, Tp.nTimeZone, Tp.nSummer, Y, M, D, SH)
-        LDTNJD(JDNow, , , Y, M, D)
+        LDTNJD(JDNow, 0, 0, Y, M, D, 12)
 
         Static FirstTime As Boolean
         Dim Daf As Integer

@@ -95,7 +95,9 @@ Public Class cHebrewDate
             If Password_Is_True = False Then Return ""
             Dim wDay As Short
             wDay = HebDateToDay(MyHebDate, TimeZone)
-            Return HebDayDescription(MyHebDate, wDay, Chool, "אשכנז", Zioni, "")
+            Dim Pro As DayNamePro = StringToDayNamePro("x")
+            Pro.Zioni = Zioni
+            Return HebDayDescription(MyHebDate, wDay, Chool, "אשכנז", DayNameProToString(Pro), "")
         End Get
     End Property
 
@@ -146,7 +148,7 @@ Public Class cHebrewDate
             ' This calls the default JD property with the zone plus the summer offset.
             Dim JD As Double = Me(TP.nTimeZone + TP.nSummer)
             Dim DH As Single = zConsiderLocationAlt(TP.iHeight, ConsiderLocationAlt)
-            Return JdToZman(ModAstroFunction.Set_Rise_JD(JD, TP, Type:="Sun", num:=DH, SetOrRise:="Setting"), TP, "Time/" & TimeOption)
+            Return JdToZman(ModAstroFunction.Set_Rise_JD(JD, TP, StarName:="Sun", Set_Rise_Angle:=DH, SettingOrRising:="Setting"), TP, "Time/" & TimeOption)
         End Get
     End Property
 
@@ -155,14 +157,14 @@ Public Class cHebrewDate
             If Password_Is_True = False Then Return ""
             Dim JD As Double = Me(TP.nTimeZone + TP.nSummer)
             Dim DH As Single = zConsiderLocationAlt(TP.iHeight, ConsiderLocationAlt)
-            Return JdToZman(ModAstroFunction.Set_Rise_JD(JD, TP, Type:="Sun", num:=DH, SetOrRise:="Rising"), TP, "Time/" & TimeOption)
+            Return JdToZman(ModAstroFunction.Set_Rise_JD(JD, TP, StarName:="Sun", Set_Rise_Angle:=DH, SettingOrRising:="Rising"), TP, "Time/" & TimeOption)
         End Get
     End Property
 
     Public ReadOnly Property Midday(ByVal TP As PlaceProperties, ByVal TimeOption As String) As String
         Get
             If Password_Is_True = False Then Return ""
-            Return JdToZman(Transit_JD(Me(TP.nTimeZone + TP.nSummer), TP, Type:="Sun", NegB:=False), TP, "Time/" & TimeOption)
+            Return JdToZman(Transit_JD(Me(TP.nTimeZone + TP.nSummer), TP, StarName:="Sun"), TP, "Time/" & TimeOption)
         End Get
     End Property
 

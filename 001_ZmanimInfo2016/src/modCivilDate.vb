@@ -1,4 +1,4 @@
-Module ModCivilDate
+Public Module ModCivilDate
     Dim P As String = "٠١٢٣٤٥٦٧٨٩"
 #Region "General Constants and Variables"
     Public Const CDF_WordsLong As String = "Words Long"
@@ -18,6 +18,8 @@ Module ModCivilDate
     Public Const b_First As Boolean = True
     Dim dtRavDebelitski As DataTable
     Dim dvRavDebelitski As DataView
+    Public Summer2013 As Boolean = True
+    Public NewIsraelSummerTime As Boolean
 #End Region
     Public dtParashotNames As New DataTable
     Public dvParashotNames As New DataView
@@ -2329,7 +2331,7 @@ L0:
     ''' day start from noon to midnight. Example: JD 2451545.0 at zone 0 gives (2451544 - 4) Mod 7 =
     ''' 0, which becomes 7, so 1 January 2000 is a Saturday.
     ''' </summary>
-    Public Function JdToDay(ByVal JD As Double, ByVal TimeZone As Double) As Short
+    Public Function JdToDay(ByVal JD As Double, Optional ByVal TimeZone As Double = 0) As Short
         Dim DayNum As Short = CShort((CInt(Int(JD - 0.5 + TimeZone / 24)) - 4) Mod 7)
         If DayNum = 0 Then
             DayNum = 7

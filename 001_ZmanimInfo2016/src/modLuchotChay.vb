@@ -215,26 +215,5 @@ Public Module modLuchotChay
     End Function
 
 
-    Function MonthNameToNumOLD(MonthName As String) As String
-        ' "מר" is removed anywhere in the name, so "מרחשוון" becomes "חשוון" and maps to "02A".
-        MonthName = MonthName.Replace("'", "") : MonthName = MonthName.Replace("׳", "") : MonthName = MonthName.Replace("מר", "")
-        Select Case MonthName.Trim
-            Case "תשרי" : Return "01A"
-            Case "חשוון", "חשון" : Return "02A"
-            Case "כסלו", "כסליו" : Return "03A"
-            Case "טבת" : Return "04A"
-            Case "שבט" : Return "05A"
-            Case "אדר" : Return "06A"
-            Case "אדר א" : Return "06B"
-            Case "אדר ב" : Return "06C"
-            Case "ניסן" : Return "07A"
-            Case "אייר" : Return "08A"
-            Case "סיון", "סיוון" : Return "09A"
-            Case "תמוז" : Return "10A"
-            Case "מנחם אב", "אב" : Return "11A"
-            Case "אלול" : Return "12A"
-            Case Else : Return MonthName.Trim
-        End Select
-    End Function
 
 End Module

@@ -96,7 +96,7 @@ Public Class UcHebGreDatePicker
         If Hyear < myHyearFirstYear Then
             MsgBox("השנה העברית קטנה מדי Hyear =" & Hyear.ToString)
         Else
-            CmbWeekDay.SelectedIndex = ModChangesFunctions.NjdToDay(NJD, ML)
+            CmbWeekDay.SelectedIndex = ModCivilDate.NjdToDay(NJD, ML)
             ' Adds a missing last day, such as a 30th, so the index below exists.
             If CmbHday.Items.Count - 1 < Hday - 1 Then CmbHday.Items.Add(StringsFunctions.Gim(Hday, True))
             Try
@@ -123,7 +123,7 @@ Public Class UcHebGreDatePicker
             WeekNum_Update(NJD)
             Dim w = New Date(2000, 1, 1, 0, 0, 0)
             dtp1.Value = w.AddHours(Hrs)
-            Wd = ModChangesFunctions.NjdToDay(NJD, ML)
+            Wd = ModCivilDate.NjdToDay(NJD, ML)
             ' Host screens are told only while auto update is checked.
             If chkAutoUpdate.Checked Then RaiseEvent JD_Changed(NJD)
         End If
@@ -141,7 +141,7 @@ Public Class UcHebGreDatePicker
         Dim d1 As Short
         Dim d As Integer
         HDTNJD(jd1, ML.nTimeZone, ML.nSummer, Hyear, 1, 1, 12)
-        d1 = ModChangesFunctions.NjdToDay(jd1, ML)
+        d1 = ModCivilDate.NjdToDay(jd1, ML)
         d = NJD - jd1 + d1 - 1
         NumWeeks = Int(d / 7) + 1
         ' lastHyear is static, so the parasha and month lists are rebuilt only when the year
@@ -404,9 +404,9 @@ Public Class UcHebGreDatePicker
 
     Private Sub CmbWeekDay_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbWeekDay.SelectedIndexChanged
         If Not NoEvents Then
-            If ModChangesFunctions.NjdToDay(myJD, ML) = CmbWeekDay.SelectedIndex Then Exit Sub
+            If ModCivilDate.NjdToDay(myJD, ML) = CmbWeekDay.SelectedIndex Then Exit Sub
             ' Moves within the same week by the difference between the weekday indexes.
-            myJD = myJD + CmbWeekDay.SelectedIndex - ModChangesFunctions.NjdToDay(myJD, ML)
+            myJD = myJD + CmbWeekDay.SelectedIndex - ModCivilDate.NjdToDay(myJD, ML)
             aaRefresh(myJD)
         End If
     End Sub

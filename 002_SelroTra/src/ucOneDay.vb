@@ -287,7 +287,7 @@ Partial Public Class ucOneDay
                 bIsChagOrShabat = True
             Else
                 sDescription = HebDayDescription(Sod, DayShaa, IsChool(ML), "אשכנז", conDayNameProperties, "")
-                bIsChagOrShabat = ModChangesFunctions.Hag(Sod.Year, Sod.Month, Sod.Day, IsChool(ML)) = "חג"
+                bIsChagOrShabat = ModHebDate.Chag(Sod.Year, Sod.Month, Sod.Day, IsChool(ML)) = "חג"
             End If
             Dim dSetJD As Double
             Dim dRiseJD As Double

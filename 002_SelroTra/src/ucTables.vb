@@ -210,13 +210,13 @@ Public Class ucTables
             ' A view name must match a Case label exactly. An unknown name binds an empty table.
             Select Case conViewOption
                 Case "זמנים המודיע יומי"
-                    dt = .Content_Daily_Hamodia(JD, ModPublics.DtZmanim, ModPublics.DtLocations, 1125899906842624, 0)
+                    dt = .Content_Daily_Privolia(JD, ModPublics.DtZmanim, ModPublics.DtLocations, 1125899906842624, 0)
                 Case "המודיע בצרפתית יומי"
-                    dt = .Content_Daily_Hamodia(JD, ModPublics.DtZmanim, ModPublics.DtLocations, 1125899906842624, 3)
+                    dt = .Content_Daily_Privolia(JD, ModPublics.DtZmanim, ModPublics.DtLocations, 1125899906842624, 3)
                 Case "המודיע בצרפתית שנתי"
                     dt = .Content_HebrewYear_French(JD, ModPublics.FL, ModPublics.DtZmanim, ModPublics.DtLocations, 18014398509481984)
                 Case "המודיע בצרפתית שבועי"
-                    dt = .Content_Weekly_Hamodia(JD, ModPublics.FL, 1, ModPublics.DtZmanim, ModPublics.DtLocations, 9007199254740992)
+                    dt = .Content_Weekly_Privolia(JD, ModPublics.FL, 1, ModPublics.DtZmanim, ModPublics.DtLocations, 9007199254740992)
                 Case "לוח חב״ד יומי"
                     dt = .Content_Daily_Chabad(JD, ModPublics.DtZmanim, ModPublics.DtLocations, 1125899906842624)
                 Case "לוח חב״ד שנתי"
