@@ -36,7 +36,7 @@ Public Class frmEditLocationRec
         If btnApply.Visible Then ApplySub()
     End Sub
     Private Sub SetLanguage()
-        If InterfaceLanguage = SupportedlanguagesEnum.Hebrew Or InterfaceLanguage = SupportedlanguagesEnum.HebrewZion Then
+        If InterfaceLanguage = cLanguage.Hebrew Or InterfaceLanguage = cLanguage.Yiddish Then
             btnOK.Text = "אשר"
             btnCancel.Text = "בטל"
             grpEditLocationName.Text = "עריכת שם המקום"

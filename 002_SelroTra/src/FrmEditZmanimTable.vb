@@ -58,7 +58,6 @@ Partial Public Class FrmEditZmanimTable
     ''' stops this declaration from compiling unless the type name is qualified.
     ''' </summary>
     Public Event ChangeMainLocation As ChangeMainLocationEventHandler
-    Dim myFixedLocation As Boolean
 
     ''' <summary>
     ''' Until they are assigned, these strings hold Nothing, not an empty string, so reads must

@@ -60,10 +60,10 @@ Public Class FrmLocationsList
         Dim sPlaceName As String = ""
 
         Select Case InterfaceLanguage
-            Case TxtConst.eHebrew
+            Case cLanguage.Hebrew
                 Col = "Hebrew"
                 sPlaceName = TP.HebName
-            Case TxtConst.eEnglish
+            Case cLanguage.English
                 Col = "English"
                 sPlaceName = TP.EngName
         End Select
@@ -175,7 +175,7 @@ Public Class FrmLocationsList
     ''' only eHebrew.
     ''' </summary>
     Private Sub SetLanguage()
-        If (InterfaceLanguage = TxtConst.eHebrew) Or (InterfaceLanguage = TxtConst.eFakeHebrew) Then
+        If (InterfaceLanguage = cLanguage.Hebrew) Or (InterfaceLanguage = cLanguage.Yiddish) Then
             tsbEdit.Text = "ערוך רשומה"
             tsbOK.Text = "אשר"
             tsbNew.Text = "חדש"
@@ -353,7 +353,7 @@ Public Class FrmLocationsList
     Private Sub tsbDeletePlace_Click(sender As Object, e As EventArgs) Handles tsbDeleteLocation.Click
         If SelRowIndex < 0 Then Exit Sub
         Dim token As Int32
-        If InterfaceLanguage <> TxtConst.eHebrew Then
+        If InterfaceLanguage <> cLanguage.Hebrew Then
             token = MsgBox("The select location will delete!", MsgBoxStyle.YesNo, dvLocations.Item(SelRowIndex).Item("English"))
         Else
             token = MsgBox("המיקום הנבחר ימחק!", MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.YesNo Or MsgBoxStyle.MsgBoxRtlReading, dvLocations.Item(SelRowIndex).Item("Hebrew"))
@@ -392,7 +392,7 @@ Public Class FrmLocationsList
     Sub AlramAboutChange()
         If LocationTableChanged Then
             Dim token As MsgBoxResult
-            If InterfaceLanguage <> TxtConst.eHebrew Then
+            If InterfaceLanguage <> cLanguage.Hebrew Then
                 token = MsgBox("Locations file was changed. to you want to save it?", MsgBoxStyle.YesNo)
             Else
                 token = MsgBox("קובץ רשימת המקומות שונה. האם ברצונך לאחסנו בכונן?", MsgBoxStyle.YesNo)
@@ -432,7 +432,7 @@ Public Class FrmLocationsList
     ''' </summary>
     Sub UpdateTitle()
         Select Case InterfaceLanguage
-            Case TxtConst.eHebrew
+            Case cLanguage.Hebrew
                 Dim sChanged As String = "לא"
                 If LocationTableChanged Then sChanged = "כן"
                 Me.Text = "קובץ רשימת המקומות:     עבר שינויים: " & sChanged & "  " & My.Settings.LocationFileName

@@ -57,6 +57,45 @@ Module ModPublics
     Public Hamodia As Boolean = False
     Public Chabad As Boolean = False
 
+    ''' <summary>
+    ''' Fits the columns to their content; the header text counts only when IncludeHeader is True.
+    ''' </summary>
+    Public Sub Set_Columns_Width(dg As DataGridView, IncludeHeader As Boolean)
+        dg.AutoResizeColumns(If(IncludeHeader, DataGridViewAutoSizeColumnsMode.AllCells, DataGridViewAutoSizeColumnsMode.AllCellsExceptHeader))
+    End Sub
+
+    Public Sub SetDisplayIndex(dg As DataGridView)
+        For Each C As DataGridViewColumn In dg.Columns
+            C.DisplayIndex = C.Index
+        Next
+    End Sub
+
+    Public Sub DataGridFontSizePlus(dg As DataGridView)
+        With dg.DefaultCellStyle
+            .Font = New Font(.Font.Name, .Font.Size * 1.1F, .Font.Style)
+        End With
+    End Sub
+
+    Public Sub DataGridFontSizeMinus(dg As DataGridView)
+        With dg.DefaultCellStyle
+            .Font = New Font(.Font.Name, .Font.Size / 1.1F, .Font.Style)
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' An item of FrmEditZmanimTable.CmbSpDayToday.
+    ''' </summary>
+    Public Enum eSpecialDay
+        Shabbat_New_Year = 5
+    End Enum
+
+    ''' <summary>
+    ''' ucOneDay.conPeriod: 3 draws the compact cell of a month grid.
+    ''' </summary>
+    Public Enum dcPeriodType
+        cycleMonth = 3
+    End Enum
+
 
 
 End Module

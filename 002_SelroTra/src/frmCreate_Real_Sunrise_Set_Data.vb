@@ -102,9 +102,9 @@ Friend Class frmCreate_Real_Sunrise_Set_Data
 
             If FromMonth > 1 Then
                 Select Case InterfaceLanguage
-                    Case FieldLanguageStates.Hebrew_State
+                    Case cLanguage.Hebrew
                         MsgBox("הכנס שוב לאתר נסה להקיש ^A ואח^כ ^C ולהדביק מחדש")
-                    Case FieldLanguageStates.English_State
+                    Case cLanguage.English
                         MsgBox("Explore Website. Press ^A ^C  and try to paste again.")
                 End Select
                 Exit Sub
@@ -207,8 +207,8 @@ Friend Class frmCreate_Real_Sunrise_Set_Data
             Case OpenMode.Output
                 If tscbSelectYear.Text = "None" Then
 
-                    If InterfaceLanguage = FieldLanguageStates.Hebrew_State Then
-                        MsgBox("בחר שנה!", MsgBoxStyle.RightJustify)
+                    If InterfaceLanguage = cLanguage.Hebrew Then
+                        MsgBox("בחר שנה!", MsgBoxStyle.MsgBoxRight)
                     Else
                         MsgBox("Select Year!")
                     End If
@@ -305,8 +305,8 @@ Friend Class frmCreate_Real_Sunrise_Set_Data
 
             Dim TmpFiNa As New FileInfo(.FileName)
             Dim TmpStr As String = TmpFiNa.Name.Replace(".Luchot", "")
-            Dim TmpStrArr() As String = Split(TmpStr, "~")
-            ' Without ".Luchot", the file name must split on "~" into at least three parts. Part 0
+            Dim TmpStrArr() As String = Split(TmpStr, "_")
+            ' Without ".Luchot", the file name splits on "_" as Luchot_Chay_Table_Name joins it. Part 0
             ' is the locality and part 2 is the year. With fewer parts this throws after the table
             ' has already loaded.
             tscbSelectYear.Text = TmpStrArr(2)
@@ -340,7 +340,7 @@ Friend Class frmCreate_Real_Sunrise_Set_Data
     End Sub
 
     Private Sub SetLanguage()
-        If InterfaceLanguage = FieldLanguageStates.Hebrew_State Or InterfaceLanguage = FieldLanguageStates.Azerbaizani Then
+        If InterfaceLanguage = cLanguage.Hebrew Or InterfaceLanguage = cLanguage.Yiddish Then
             tsbOK.Text = "אשר"
             tsbClear.Text = "נקה"
             tsbOpen.Text = "פתח"
@@ -382,7 +382,7 @@ Friend Class frmCreate_Real_Sunrise_Set_Data
         Dim Result As Int32
         ' Prompts only when a row change or delete was seen since the last load or save.
         If Not TableChanged Then Exit Sub
-        If InterfaceLanguage <> FieldLanguageStates.Hebrew_State Then
+        If InterfaceLanguage <> cLanguage.Hebrew Then
             Result = MsgBox(SunriseSetFilename & vbCrLf & "Sunrise file was changed. to you want to save it?", MsgBoxStyle.YesNo, SunriseSetFilename)
         Else
             Result = MsgBox(SunriseSetFilename & vbCrLf & "קובץ הזריחה שונה. האם ברצונך לאחסנו בכונן?", MsgBoxStyle.YesNo, SunriseSetFilename)
@@ -400,7 +400,7 @@ Friend Class frmCreate_Real_Sunrise_Set_Data
     Private Sub frm_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         NoEvents = True
         UpdateTitle()
-        If TextLanguage = FieldLanguageStates.Hebrew_State Then
+        If TextLanguage = cLanguage.Hebrew Then
             dg1.RightToLeft = RightToLeft.Yes
         Else
             dg1.RightToLeft = RightToLeft.No

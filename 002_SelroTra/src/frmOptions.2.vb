@@ -145,12 +145,12 @@ Partial Public Class frmOptions
         ' With a fixed winter or summer clock the user is told the times ignore clock changes.
         ' Cancel stops the export.
         Select Case frmMain.conClock
-            Case cSpecialClock.WinterClock
+            Case cClock.Winter
                 Beep()
                 If MsgBox("הזמנים הם תמיד לפי שעון חורף", MsgBoxStyle.OkCancel) = vbCancel Then
                     Exit Sub
                 End If
-            Case cSpecialClock.SummerClock
+            Case cClock.Summer
                 Beep()
                 If MsgBox("הזמנים הם תמיד לפי שעון קיץ", MsgBoxStyle.OkCancel) = vbCancel Then
                     Exit Sub

@@ -51,10 +51,10 @@ Partial Class frmOptions
     Friend WithEvents chk_Return_Midnight_If_No_Setting As System.Windows.Forms.CheckBox
     Friend WithEvents btnEditLuchotChay As System.Windows.Forms.Button
     Friend WithEvents lblComment As System.Windows.Forms.Label
-    Friend WithEvents tpCleverSign As System.Windows.Forms.TabPage
+    Friend WithEvents tpIxriVo As System.Windows.Forms.TabPage
     Friend WithEvents PictureBox5 As System.Windows.Forms.PictureBox
     Friend WithEvents btnProspect As System.Windows.Forms.Button
     Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
-    Friend WithEvents btnCleverSignWebSite As System.Windows.Forms.Button
-    Friend WithEvents rbnCleverSign As System.Windows.Forms.RadioButton
+    Friend WithEvents btnIxriVoWebSite As System.Windows.Forms.Button
+    Friend WithEvents rbnIxriVo As System.Windows.Forms.RadioButton
 End Class

@@ -25,7 +25,7 @@ Partial Public Class frmOptions
 	Dim ucRbnShonot As ucBtn
 	Dim ucRbnSummerTime As ucBtn
 	Dim ucRbnLocation As ucBtn
-    Dim ucRbnCleverSign As ucBtn
+    Dim ucRbnIxriVo As ucBtn
 	''' <summary>
 	''' Stays Nothing until it is first assigned, so code that reads it must allow for that.
 	''' </summary>

@@ -203,7 +203,7 @@ Public Class frmPrint
 
         'Calculate the lines positions (X1)
         D1(0) = 0
-        If InterfaceLanguage = enmLanguage.Hebrew Then
+        If InterfaceLanguage = cLanguage.Hebrew Then
             For I = 1 To T
                 D1(I) = D1(I - 1) + W(T - I)
             Next
@@ -273,7 +273,7 @@ Public Class frmPrint
         TextFormat = New StringFormat
 
         'Text format defines RTL Alignment
-        If TextLanguage = enmLanguage.Hebrew Then
+        If TextLanguage = cLanguage.Hebrew Then
             ' Text direction follows TextLanguage, while column order follows InterfaceLanguage.
             TextFormat.FormatFlags = StringFormatFlags.DirectionRightToLeft
         Else
@@ -310,7 +310,7 @@ Public Class frmPrint
         For I = 0 To T - 1
             Dim ColHeader As String = ""
             'Draw Title
-            If InterfaceLanguage = enmLanguage.Hebrew Then
+            If InterfaceLanguage = cLanguage.Hebrew Then
                 ColHeader = DT.Columns(T - 1 - I).ColumnName
             Else
                 ColHeader = DT.Columns(I).ColumnName
@@ -323,7 +323,7 @@ Public Class frmPrint
 
             For J = 0 To DT.Rows.Count - 1
                 Dim CellText As String = ""
-                If InterfaceLanguage = enmLanguage.Hebrew Then
+                If InterfaceLanguage = cLanguage.Hebrew Then
                     CellText = DT.Rows(J).Item(T - 1 - I).ToString
                 Else
                     CellText = DT.Rows(J).Item(I).ToString

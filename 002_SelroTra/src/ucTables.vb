@@ -286,7 +286,7 @@ Public Class ucTables
 
         ' All flags are read first and rows are deleted from the end, so the indexes of rows not
         ' yet visited stay valid.
-        If Not ShowAll Then
+        If Not ShowAll AndAlso dt IsNot Nothing Then
             Dim RowHasTime(dt.Rows.Count - 1) As Boolean
             Dim R As Short
             For R = 0 To dt.Rows.Count - 1
