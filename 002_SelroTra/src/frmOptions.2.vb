@@ -330,6 +330,14 @@ Partial Public Class frmOptions
     Private Sub lblObnoLia_Click(sender As Object, e As EventArgs) Handles lblObnoLia.Click
 
     End Sub
+    Private Sub lblDavidSofer_Click(sender As Object, e As EventArgs) Handles lblDavidSofer.Click
+
+    End Sub
+    Private Sub lblDavidSofer_DoubleClick(sender As Object, e As EventArgs) Handles lblDavidSofer.DoubleClick
+        ' Marks with "*" a zman whose time and name repeat the row above; not saved.
+        דוד_סופר = Not דוד_סופר
+        frmMain.aaRefresh()
+    End Sub
     Private Sub lblt2_DoubleClick(sender As Object, e As EventArgs) Handles lblObnoLia.DoubleClick
         Dim strPass = InputBox("Password mm")
         ' The accepted entry ends with the current minute as two digits, so it only works during

@@ -78,6 +78,7 @@ Partial Class frmOptions
         Me.lblt8 = New System.Windows.Forms.Label()
         Me.rbnRTL = New System.Windows.Forms.RadioButton()
         Me.tpOthers = New System.Windows.Forms.TabPage()
+        Me.lblDavidSofer = New System.Windows.Forms.Label()
         Me.lblSunrise22 = New System.Windows.Forms.Label()
         Me.btnSunrise22 = New System.Windows.Forms.Button()
         Me.pnlShonot = New System.Windows.Forms.Panel()
@@ -1096,6 +1097,7 @@ Partial Class frmOptions
         'tpOthers
         '
         Me.tpOthers.BackColor = System.Drawing.Color.FromArgb(CType(CType(216, Byte), Integer), CType(CType(231, Byte), Integer), CType(CType(242, Byte), Integer))
+        Me.tpOthers.Controls.Add(Me.lblDavidSofer)
         Me.tpOthers.Controls.Add(Me.lblSunrise22)
         Me.tpOthers.Controls.Add(Me.btnSunrise22)
         Me.tpOthers.Controls.Add(Me.pnlShonot)
@@ -1230,6 +1232,14 @@ Partial Class frmOptions
         Me.lnkUpdate.Text = "לחץ כאן"
         Me.lnkUpdate.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.lnkUpdate.Visible = False
+        '
+        'lblDavidSofer
+        '
+        Me.lblDavidSofer.AutoSize = True
+        Me.lblDavidSofer.Font = New System.Drawing.Font("Arial", 8.0!)
+        Me.lblDavidSofer.Location = New System.Drawing.Point(8, 290)
+        Me.lblDavidSofer.Name = "lblDavidSofer"
+        Me.lblDavidSofer.Text = "דוד סופר"
         '
         'lblt6
         '
