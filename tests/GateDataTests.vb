@@ -57,7 +57,7 @@ Public Class GateDataTests
     Public Sub DailyTimesGiveTrueSunriseAndSunset(English As String, Region As String, TrueSunrise As Double, TrueSunset As Double)
         Dim G As New Gate("")
         SetLicenceFlag(True)
-        Dim Dt = G.Content_Daily_Times(New Date(2025, 1, 17, 12, 0, 0), Gate.M_Ashkenazi, Place(G, English, Region), 1)
+        Dim Dt = G.Content_Daily_Times(New Date(2025, 1, 17), Gate.M_Ashkenazi, Place(G, English, Region), 1)
         Dim Sunrise = Minutes(Dt, "זריחה"), Midday = Minutes(Dt, "חצות"), Sunset = Minutes(Dt, "שקיעה"), Nightfall = Minutes(Dt, "צאת הכוכבים")
         Assert.InRange(Sunrise, TrueSunrise - 1, TrueSunrise + 1)
         Assert.InRange(Sunset, TrueSunset - 1, TrueSunset + 1)
@@ -84,7 +84,7 @@ Public Class GateDataTests
         Dim G As New Gate("")
         SetLicenceFlag(False)
         Try
-            Assert.Equal(0, G.Content_Daily_Times(New Date(2025, 1, 17, 12, 0, 0), Gate.M_Ashkenazi, Place(G, "Jerusalem", "Israel"), 1).Rows.Count)
+            Assert.Equal(0, G.Content_Daily_Times(New Date(2025, 1, 17), Gate.M_Ashkenazi, Place(G, "Jerusalem", "Israel"), 1).Rows.Count)
         Finally
             SetLicenceFlag(True)
         End Try

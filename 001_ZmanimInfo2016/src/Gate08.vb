@@ -211,8 +211,9 @@ Public Class Gate
     Public Function DateToJulDay(MyDate As Date, TimeZone As Single) As Double
         Dim JD As Double
         Dim MyHour As Double = MyDate.TimeOfDay.TotalHours
-        ' The added 0.0000000001 hour is about 0.36 microseconds, far below any displayed second.
-        LDTNJD(JD, TimeZone, 0.0, MyDate.Year, MyDate.Month, MyDate.Day, MyHour + 0.0000000001)
+        ' The added 0.000001 hour (3.6 ms, far below any displayed second) keeps a midnight inside its
+        ' own day; a smaller step is lost in a Julian day of about 2.46 million.
+        LDTNJD(JD, TimeZone, 0.0, MyDate.Year, MyDate.Month, MyDate.Day, MyHour + 0.000001)
 
         Return JD
     End Function

@@ -98,7 +98,7 @@ CheckSameName:
                     End If
                     If dtZmanim.Rows(i).Item("ZmanDisplay") Then
                         Dim Details As String = dtZmanim.Rows(i).Item("Details").ToString
-                        Dim S As String = JdToZman(UTtimeArr(i), TP, dtZmanim.Rows(i).Item("ViewOption"), dtZmanim.Rows(i).Item("Lang"), "אשכנז", Details, "Closest")
+                        Dim S As String = JdToZman(UTtimeArr(i), MyLocation, dtZmanim.Rows(i).Item("ViewOption"), dtZmanim.Rows(i).Item("Lang"), "אשכנז", Details, "Closest")
                         If S.Trim <> "" Then
                             nyi += 1
                             .Rows.Add()
