@@ -61,7 +61,7 @@ Public Class LimudimTests
 
     <Fact>
     Public Sub DirshuLearnsSundayToThursdayAndReviewsOnFridayFrom20Feb2022()
-        Assert.Equal("לא נהג", View("Limudim/Dirshu_Daf_Yomi_BaHalacha", New Date(2022, 1, 30)))
+        Assert.Equal("לא נהג", View("Limudim/Dirshu_Daf_Yomi_BaHalacha", New Date(2021, 12, 25)))
         Assert.Equal("סימן א סעיף א", View("Limudim/Dirshu_Daf_Yomi_BaHalacha", New Date(2022, 2, 20)))
         Assert.Equal("חזרה: סימן א סעיף א - סימן ב סעיף ה", View("Limudim/Dirshu_Daf_Yomi_BaHalacha", New Date(2022, 2, 25)))
     End Sub

@@ -20,7 +20,7 @@ Public Module ModLimudim
         ' Rebuilds the Julian day from the local calendar date at hour 12, so the portion changes
         ' with the local date rather than with the instant passed in.
         LDTNJD(JDNow, 0, 0, Y, M, D, 12)
-        If (Y * 1000 + M * 100 + D) < 2022220 Then Return "לא נהג"
+        If (Y * 10000 + M * 100 + D) < 20220220 Then Return "לא נהג"
         If dtDirshu_Daf_Yomi_BaHalacha Is Nothing Then
             dtDirshu_Daf_Yomi_BaHalacha = ConvertStringToDataTable_WithTab(My.Resources.res_Fixed_Texts_Dll.Dirshu_Daf_Yomi_Bahalcha)
         End If
@@ -1660,13 +1660,13 @@ Public Module ModLimudim
             Tanya = "" & TanyaPshuta(Hm, Hd)
             ' In a 29-day month 2 or 3, day 29 also appends the day-30 text.
             If (Hm = 2 Or Hm = 3) And (Hd = 29) And (HebMonthDaysCount(Hy, Hm) = 29) Then
-                Tanya &= TanyaPshuta(Hm, 30)
+                Tanya &= ", " & TanyaPshuta(Hm, 30)
             End If
 
         ElseIf LeapHebrewCalendar = True Then
             Tanya = "" & TanyaMeuberet(Hm, Hd)
             If (Hm = 2 Or Hm = 3) And (Hd = 29) And (HebMonthDaysCount(Hy, Hm) = 29) Then
-                Tanya &= TanyaMeuberet(Hm, 30)
+                Tanya &= ", " & TanyaMeuberet(Hm, 30)
 
             End If
 
