@@ -308,7 +308,7 @@ Public Class frmMain
         Text = "SelroTra"
         Size = New Size(1200, 780)
         RightToLeft = RightToLeft.Yes
-        Dim pnlTop As New FlowLayoutPanel With {.Dock = DockStyle.Top, .Height = 64, .FlowDirection = FlowDirection.RightToLeft, .BackColor = Sel_Back_Color}
+        Dim pnlTop As New FlowLayoutPanel With {.Dock = DockStyle.Top, .AutoSize = True, .FlowDirection = FlowDirection.RightToLeft, .BackColor = Sel_Back_Color}
         Dim Buttons = {({"btnDaily", "יומי"}), ({"btnWeekly", "שבועי"}), ({"btnMonthly", "חודשי"}), ({"btnTables", "טבלאות"}), ({"btnPlaces", "מקומות"}), ({"btnOptions", "אפשרויות"})}
         Dim Images = {({My.Resources.btnDaily_Press, My.Resources.btnDaily_Hover, My.Resources.btnDaily_active}),
                       ({My.Resources.btnWeekly_Press, My.Resources.btnWeekly_Hover, My.Resources.btnWeekly_Active}),

@@ -319,6 +319,8 @@ Public Class ucTables
 
             ' Display order is only rearranged for tables under 100 rows.
             If dt.Rows.Count < 100 Then SetDisplayIndex(dgTable)
+            ' Mono sizes AllCells columns only when they are made, before the rows come in.
+            If dgTable.ColumnCount > 2 Then Set_Columns_Width(dgTable, False)
 
             LblTitle.Text = dt.TableName
         End If
