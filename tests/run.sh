@@ -3,9 +3,13 @@
 # (e.g. -method "*Rain*"). Ends with "N passed, N failed".
 cd "$(dirname "$0")/.." || exit 1
 dotnet build SelroTra.sln -nologo -clp:ErrorsOnly || exit 1
-runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
-out=$(MONO_IOMAP=all xvfb-run -a mono "$runner" tests/bin/Debug/net48/ZmanimTests.dll -noshadow "$@" 2>&1)
+# The runner sits beside the tests, so the program's start path (its folder) is the tests' bin folder,
+# and a fresh HOME gives the program default settings.
+cp "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net472/* tests/bin/Debug/net48/
+home=$(mktemp -d)
+out=$(HOME="$home" MONO_IOMAP=all xvfb-run -a mono tests/bin/Debug/net48/xunit.console.exe tests/bin/Debug/net48/ZmanimTests.dll -noshadow "$@" 2>&1)
 rc=$?
+rm -rf "$home"
 echo "$out"
 sum=$(echo "$out" | grep -oE 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+' | tail -1)
 read -r total errors failed skipped <<<"$(echo "$sum" | grep -oE '[0-9]+' | tr '\n' ' ')"
