@@ -1,0 +1,106 @@
+''' <summary>
+''' The zmanim editor's dialogs, opened by their buttons, and the options' hidden switch.
+''' </summary>
+Public Class DialogTests
+
+    Private Shared Function Forms() As SelroTra.My.MyProject.MyForms
+        Return SelroTra.My.MyProject.Forms
+    End Function
+
+    ''' <summary>Runs Check with the editor open on the main form's table, then closes it unchanged.</summary>
+    Private Shared Sub WithEditor(Check As Action(Of SelroTra.FrmEditZmanimTable))
+        Ui.Run(Sub()
+                   Dim F = Ui.Main()
+                   F.conLicense_Stage = 1
+                   Dim Editor = Forms.FrmEditZmanimTable
+                   Editor.Show()
+                   Ui.Pump()
+                   Try
+                       Editor.lstZmanim.SelectedIndex = 1
+                       Check(Editor)
+                   Finally
+                       ModCalculateZmanim.ZmanimTableChangedDll = False
+                       Editor.Close()
+                       F.conZmanimFileName = F.conZmanimFileName
+                   End Try
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LocationDialogPutsTheChosenPlaceInTheZmanRow()
+        WithEditor(Sub(Editor)
+                       Editor.chkSpecialLocation.Checked = True
+                       Ui.WhenShown(Of SelroTra.frmSelectLocation)(Sub(D)
+                                                                       D.ucZmanLocation1.prRegion = "US"
+                                                                       D.ucZmanLocation1.prLocation = "ניו יורק"
+                                                                       D.btnOK.PerformClick()
+                                                                   End Sub)
+                       Editor.btnEditLocation.PerformClick()
+                       Dim Row = Forms.frmMain.conDtZmanim.Rows(1)
+                       Assert.Equal({"ניו יורק", "US"}, {Row("Hebrew").ToString, Row("Region").ToString})
+                       ' Cancel brings nothing back.
+                       Ui.WhenShown(Of SelroTra.frmSelectLocation)(Sub(D)
+                                                                       D.ucZmanLocation1.prRegion = "Europe"
+                                                                       D.ucZmanLocation1.prLocation = "לונדון"
+                                                                       D.btnCancel.PerformClick()
+                                                                   End Sub)
+                       Editor.btnEditLocation.PerformClick()
+                       Assert.Equal("ניו יורק", Row("Hebrew").ToString)
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ViewDialogShowsTheRowsOfTheTableBeingEdited()
+        WithEditor(Sub(Editor)
+                       Dim Shown As Integer = -1
+                       Ui.WhenShown(Of SelroTra.FrmViewZmanimFile)(Sub(D)
+                                                                       Shown = D.dgZmanim.Rows.Count
+                                                                       Assert.True(D.dgZmanim.ReadOnly)
+                                                                       D.Close()
+                                                                   End Sub)
+                       Editor.tsbView.PerformClick()
+                       Assert.Equal(Forms.frmMain.conDtZmanim.Rows.Count, Shown)
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RefractionDialogSetsTheAltitudeOfTheBaseTime()
+        Ui.Run(Sub()
+                   Ui.Main()
+                   ModCalculateZmanim.SelBaseTime = ModCalculateZmanim.Convert_String_To_BaseTime("Sunrise/0/-0.5/Unchecked/False/0")
+                   Dim Base = Forms.FrmEditBaseZman
+                   Base.Show()
+                   Ui.Pump()
+                   Try
+                       ' 34' of refraction and 16' of semidiameter.
+                       Ui.WhenShown(Of SelroTra.FrmRefraction)(Sub(D)
+                                                                   D.txtRefraction.Text = "0.567"
+                                                                   D.btnOK.PerformClick()
+                                                               End Sub)
+                       Base.btnEditAltitude.PerformClick()
+                       Assert.Equal(-0.833F, ModCalculateZmanim.SelBaseTime.SetOrRiseAltitude)
+                       Ui.WhenShown(Of SelroTra.FrmRefraction)(Sub(D)
+                                                                   D.txtRefraction.Text = "1"
+                                                                   D.btnCancel.PerformClick()
+                                                               End Sub)
+                       Base.btnEditAltitude.PerformClick()
+                       Assert.Equal(-0.833F, ModCalculateZmanim.SelBaseTime.SetOrRiseAltitude)
+                   Finally
+                       Base.Close()
+                   End Try
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DoubleClickOnDavidSoferSwitchesTheRepeatMark()
+        Ui.Run(Sub()
+                   Ui.Main()
+                   Dim Label = Forms.frmOptions.lblDavidSofer
+                   Assert.Same(Forms.frmOptions.tpOthers, Label.Parent)
+                   Dim Before = ModCalculateZmanim.דוד_סופר
+                   GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Label, {EventArgs.Empty})
+                   Assert.Equal(Not Before, ModCalculateZmanim.דוד_סופר)
+                   GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Label, {EventArgs.Empty})
+               End Sub)
+    End Sub
+End Class
