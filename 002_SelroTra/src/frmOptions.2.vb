@@ -145,12 +145,12 @@ Partial Public Class frmOptions
         ' With a fixed winter or summer clock the user is told the times ignore clock changes.
         ' Cancel stops the export.
         Select Case frmMain.conClock
-            Case cSpecialClock.WinterClock
+            Case cClock.Winter
                 Beep()
                 If MsgBox("הזמנים הם תמיד לפי שעון חורף", MsgBoxStyle.OkCancel) = vbCancel Then
                     Exit Sub
                 End If
-            Case cSpecialClock.SummerClock
+            Case cClock.Summer
                 Beep()
                 If MsgBox("הזמנים הם תמיד לפי שעון קיץ", MsgBoxStyle.OkCancel) = vbCancel Then
                     Exit Sub
@@ -329,6 +329,14 @@ Partial Public Class frmOptions
 
     Private Sub lblObnoLia_Click(sender As Object, e As EventArgs) Handles lblObnoLia.Click
 
+    End Sub
+    Private Sub lblDavidSofer_Click(sender As Object, e As EventArgs) Handles lblDavidSofer.Click
+
+    End Sub
+    Private Sub lblDavidSofer_DoubleClick(sender As Object, e As EventArgs) Handles lblDavidSofer.DoubleClick
+        ' Marks with "*" a zman whose time and name repeat the row above; not saved.
+        דוד_סופר = Not דוד_סופר
+        frmMain.aaRefresh()
     End Sub
     Private Sub lblt2_DoubleClick(sender As Object, e As EventArgs) Handles lblObnoLia.DoubleClick
         Dim strPass = InputBox("Password mm")

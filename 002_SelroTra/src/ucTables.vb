@@ -286,7 +286,7 @@ Public Class ucTables
 
         ' All flags are read first and rows are deleted from the end, so the indexes of rows not
         ' yet visited stay valid.
-        If Not ShowAll Then
+        If Not ShowAll AndAlso dt IsNot Nothing Then
             Dim RowHasTime(dt.Rows.Count - 1) As Boolean
             Dim R As Short
             For R = 0 To dt.Rows.Count - 1
@@ -319,6 +319,8 @@ Public Class ucTables
 
             ' Display order is only rearranged for tables under 100 rows.
             If dt.Rows.Count < 100 Then SetDisplayIndex(dgTable)
+            ' Mono sizes AllCells columns only when they are made, before the rows come in.
+            If dgTable.ColumnCount > 2 Then Set_Columns_Width(dgTable, False)
 
             LblTitle.Text = dt.TableName
         End If
