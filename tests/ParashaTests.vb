@@ -1,0 +1,57 @@
+''' <summary>
+''' Weekly portion, haftara and Torah reading (Parashot_14_Kinds2, Parashot_Data1). Expected values
+''' follow the yearly cycle: Bereshit after Simchat Torah, Devarim before 9 Av, Nitzavim before Rosh
+''' Hashana, and a Shabbat that is Yom Tov only abroad (22 Nisan, 7 Sivan) puts Israel a portion
+''' ahead until the diaspora joins a pair that Israel reads apart.
+''' </summary>
+<Collection("Gate")>
+Public Class ParashaTests
+
+    Private Shared ReadOnly Gate1 As New Gate("")
+
+    Private Shared Function Day(Y As Short, M As Short, D As Short) As Hebrew_Date
+        Type.GetType("Zmanim_Info_2016.modFriendVariables, ZmanimInfo2016").GetField("Password_Is_True").SetValue(Nothing, True)
+        Return ModHebDate.CivilDateToHebrew_Date(ModCivilDate.CivilDate(Y, M, D, 12), 2)
+    End Function
+
+    <Fact>
+    Public Sub SaturdayCaptionShowsThePortionInIsraelAndAbroad()
+        Dim Jer As PlaceProperties = NameToLocationProperties("ירושלים", "Israel", False, Gate1.dtLocations)
+        Dim NY As PlaceProperties = NameToLocationProperties("ניו יורק", "US", False, Gate1.dtLocations)
+        ' The daily caption's own calls (ucDailyCal.Refresh_Daily_Caption): weekday 7, then the portion.
+        Dim Caption = Function(H As Hebrew_Date, TP As PlaceProperties) If(HebDateToDay(H, 2) = 7, "פרשת " & Parasha(H, IsChool(TP), False), "")
+        ' 5786 (גכה): 7 Sivan is Shavuot II abroad; Chukat and Balak are joined abroad only.
+        Assert.Equal({"פרשת נשא", "פרשת ב׳ דשבועות בשבת"}, {Caption(Day(2026, 5, 23), Jer), Caption(Day(2026, 5, 23), NY)})
+        Assert.Equal({"פרשת בלק", "פרשת חוקת בלק"}, {Caption(Day(2026, 6, 27), Jer), Caption(Day(2026, 6, 27), NY)})
+        ' 5782 (גכז, leap): 22 Nisan is Pesach VIII abroad; the two meet again when the diaspora joins Matot-Masei.
+        Assert.Equal({"אח״מ", "אחרון של פסח בשבת"}, {Parasha(Day(2022, 4, 23), False), Parasha(Day(2022, 4, 23), True)})
+        Assert.Equal({"מסעי", "מטות מסעי"}, {Parasha(Day(2022, 7, 30), False), Parasha(Day(2022, 7, 30), True)})
+        ' 5785 (השא): Noach on Rosh Chodesh Cheshvan, Tetzave on Shabbat Zachor, Tazria-Metzora joined.
+        Assert.Equal({"נח", "תצוה זכור", "תז״מ"}, {Parasha(Day(2024, 11, 2), True), Parasha(Day(2025, 3, 8), False), Parasha(Day(2025, 5, 3), True)})
+        ' 5784 (זחג, leap): Shemini Atzeret on Shabbat is Simchat Torah in Israel; a weekday shows its week's Shabbat.
+        Assert.Equal({"שמ״ת", "שמ״ע בשבת", "ויקהל שקלים"}, {Parasha(Day(2023, 10, 7), False), Parasha(Day(2023, 10, 7), True), Parasha(Day(2024, 3, 5), False)})
+    End Sub
+
+    <Fact>
+    Public Sub HaftaraOfAnOrdinaryAndOfSpecialShabbatot()
+        ' Lech Lecha: Isaiah 40:27-41:16 in every custom.
+        Assert.Equal("ישעיה מ,כז-מא,טז", HaftaraString(Day(2024, 11, 9), "אשכנזים", False, 1, True))
+        Assert.Equal("Isaiah 40:27-41:16", HaftaraString(Day(2024, 11, 9), "ספרדים", True, 0))
+        ' Shabbat Zachor: I Samuel 15:2-34, for Sephardim from 15:1; Shabbat Rosh Chodesh: Isaiah 66.
+        Assert.Equal({"שמואל א טו,ב-לד", "שמואל א טו,א-לד", "ישעיה סו,א-כד"},
+                     {HaftaraString(Day(2025, 3, 8), "אשכנזים", False, 1, True), HaftaraString(Day(2025, 3, 8), "ספרדים", False, 1, True),
+                      HaftaraString(Day(2024, 11, 2), "אשכנזים", True, 1, True)})
+    End Sub
+
+    <Fact>
+    Public Sub TorahReadingOfBereshitGivesBookAndAliyot()
+        ' Shabbat 24 Tishrei 5785: Genesis 1:1-2:3 for the first aliya, maftir Genesis 6:5-8.
+        Dim Dt As DataTable = Gate1.Keriah_Pereq_Pasuq(Day(2024, 10, 26), False, 2, False, False)
+        Assert.Equal(8, Dt.Rows.Count)
+        Assert.Equal({"ראשון", "בראשית", "א", "א", "ב", "ג"}, Dt.Rows(0).ItemArray.Select(Function(x) x.ToString).ToArray())
+        Assert.Equal({"מפטיר", "בראשית", "ו", "ה", "ו", "ח"}, Dt.Rows(7).ItemArray.Select(Function(x) x.ToString).ToArray())
+        Dim Eng As DataTable = Gate1.Keriah_Pereq_Pasuq(Day(2024, 10, 26), True, 2, True, False)
+        Assert.Equal({"Bereshit", "1", "1", "2", "3"}, Eng.Rows(0).ItemArray.Skip(1).Select(Function(x) x.ToString).ToArray())
+    End Sub
+
+End Class
