@@ -54,4 +54,15 @@ Public Class ParashaTests
         Assert.Equal({"Bereshit", "1", "1", "2", "3"}, Eng.Rows(0).ItemArray.Skip(1).Select(Function(x) x.ToString).ToArray())
     End Sub
 
+    <Fact>
+    Public Sub WeekdayReadingsOfCholHamoedFastsAndTheDaysAfterYomKippur()
+        Dim First = Function(Y As Short, M As Short, D As Short, Chool As Boolean) String.Join(" ", Gate1.Keriah_Pereq_Pasuq(Day(Y, M, D), Chool, 2, False, False).Rows(0).ItemArray.Skip(1))
+        ' Monday 19 Tishrei 5785: the fifth day of Sukkot in Israel (Numbers 29:26); abroad the fourth day's (29:23) first.
+        Assert.Equal("במדבר כט כו כט כח", First(2024, 10, 21, False))
+        Assert.Equal("במדבר כט כג כט כה", First(2024, 10, 21, True))
+        ' Monday 12 Tishrei, between Yom Kippur and Sukkot: Vezot HaBeracha; Friday 10 Tevet: the fast's Exodus 32:11.
+        Assert.Equal("דברים לג א לג ז", First(2024, 10, 14, False))
+        Assert.Equal("שמות לב יא לב יד", First(2025, 1, 10, False))
+    End Sub
+
 End Class

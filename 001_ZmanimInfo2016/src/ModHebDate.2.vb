@@ -155,21 +155,21 @@ Partial Public Module ModHebDate
                             ParashaName = ""
                             NoSpecialReading = True
                         End If
-                    Case "צום תשעה באב", "צום תשעה באב נדחה"
+                    Case "צום תשעה באב", "צום תשעה באב (נדחה)"
                         ParashaName = "צום תשעה באב"
                         Num_Shabbat = 3
                         IsTaanit = True
                     Case "א׳ דר״ח", "ב׳ דר״ח", "ר״ח"
                         ParashaName = "ר״ח"
                         Num_Shabbat = 4
-                    Case "צום גדליה", "צום גדליה נדחה", "צום העשירי", "תענית אסתר מוקדם", "תענית אסתר", "צום י״ז בתמוז", "צום י״ז בתמוז נדחה"
+                    Case "צום גדליה", "צום גדליה נדחה", "צום עשרה בטבת", "תענית אסתר מוקדם", "תענית אסתר", "צום י״ז בתמוז", "צום י״ז בתמוז (נדחה)"
                         ParashaName = "תענית ציבור"
                         Num_Shabbat = 3
-                    Case "הושענא רבא"
+                    Case "הושענא רבה"
                         ParashaName = "הושענא רבא"
                         If Chool Then ParashaName = ParashaName & " בחו״ל"
                         Num_Shabbat = 4
-                    Case "חוה״מ סוכות"
+                    Case "א׳ דחוה״מ סוכות", "ב׳ דחוה״מ סוכות", "ג׳ דחוה״מ סוכות", "ד׳ דחוה״מ סוכות", "ה׳ דחוה״מ סוכות"
                         Num_Shabbat = 4
                         Select Case MyHebDate.Day
                             Case 16
@@ -187,13 +187,13 @@ Partial Public Module ModHebDate
                     Case "א׳ דחנוכה", "ב׳ דחנוכה", "ג׳ דחנוכה", "ד׳ דחנוכה", "זאת חנוכה"
                         Num_Shabbat = 3
                         ParashaName = Hag
-                    Case "ה׳ דחנוכה ערב ר״ח"
+                    Case "ה׳ דחנוכה ערב ראש חודש"
                         Num_Shabbat = 3
                         ParashaName = "ה׳ דחנוכה"
-                    Case "ו׳ דחנוכה", "ו׳ דחנוכה ר״ח"
+                    Case "ו׳ דחנוכה", "ו׳ דחנוכה ראש חודש"
                         Num_Shabbat = 4
                         ParashaName = "ו׳ דחנוכה"
-                    Case "ז׳ דחנוכה ר״ח"
+                    Case "ז׳ דחנוכה ראש חודש", "ז׳ דחנוכה"
                         ' Both branches use the same data row. Only day 1 (Rosh Chodesh) gets 4
                         ' readers; the other day gets 3.
                         If MyHebDate.Day = 1 Then
@@ -203,7 +203,7 @@ Partial Public Module ModHebDate
                             Num_Shabbat = 3
                             ParashaName = Hag
                         End If
-                    Case "חוה״מ פסח"
+                    Case "א׳ דחוה״מ פסח", "ב׳ דחוה״מ פסח", "ג׳ דחוה״מ פסח", "ד׳ דחוה״מ פסח", "ה׳ דחוה״מ פסח"
                         Num_Shabbat = 4
                         ' Chars(2) is the weekday letter of 15 Nissan. When it is ה the Chol
                         ' Hamoed Pesach readings follow a different order of days.
@@ -249,12 +249,12 @@ Partial Public Module ModHebDate
                     Dim BracheSunday As Double = HebDateToJd(MyHebDate, TimeZone) + 7 - HebDate
                     Dim TempName As String
                     ' At most two weeks are tried. If that Shabbat is a holiday or Chol Hamoed,
-                    ' the next Shabbat is used. If it falls on 12–14 of month 1, the reading is
-                    ' set directly to זאת הברכה.
+                    ' the next Shabbat is used. Between Yom Kippur and Sukkot (11–14 of month 1)
+                    ' the reading is set directly to זאת הברכה.
                     For rowIdx = 1 To 2
                         Dim Hy, Hm, Hd As Int16, Ht As Single
                         NJDTHD(BracheSunday, TimeZone, 0, Hy, Hm, Hd, Ht)
-                        If Hm = 1 And (Hd >= 12 And Hd < 15) Then
+                        If MyHebDate.Month = 1 And (MyHebDate.Day >= 11 And MyHebDate.Day < 15) Then
                             ParashaName = "זאת הברכה"
                             Exit For
                         End If
