@@ -593,7 +593,6 @@ Partial Class frmOptions
         Me.btnEditZmanimFile.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.btnEditZmanimFile.TextImageRelation = System.Windows.Forms.TextImageRelation.TextBeforeImage
         Me.btnEditZmanimFile.UseVisualStyleBackColor = True
-        Me.btnEditZmanimFile.Visible = False
         '
         'tpLicense
         '
