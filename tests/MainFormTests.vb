@@ -48,13 +48,13 @@ Public Class MainFormTests
                        Assert.Equal("7:17", Cell(Grid, "זריחה"))
                        Assert.Equal("16:56", Cell(Grid, "שקיעה"))
                    Finally
-                       Places_Back(F)
+                       BackToJerusalem(F)
                        Ui.SetLicenceFlag(False)
                    End Try
                End Sub)
     End Sub
 
-    Private Shared Sub Places_Back(F As SelroTra.frmMain)
+    Private Shared Sub BackToJerusalem(F As SelroTra.frmMain)
         F.conMainLocation = PlaceDataByNumber(0)
     End Sub
 
