@@ -29,7 +29,8 @@ Friend Module Ui
                      End Try
                      Done.Set()
                  End Sub)
-        Done.Wait()
+        ' A message box left open would hold the thread: the test fails instead of hanging.
+        If Not Done.Wait(60000) Then Throw New TimeoutException("The forms' thread is held, by a message box or a dialog.")
         If Failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(Failure).Throw()
     End Sub
 
