@@ -90,4 +90,17 @@ Public Class GateDataTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub OnTheAutomaticClockSummerDatesShowSummerTime()
+        Dim G As New Gate("")
+        SetLicenceFlag(True)
+        ModCalculateZmanim.myDllClock = cClock.Auto
+        Try
+            ' Jerusalem, 17 July 2025: sunrise about 4:46 standard time, 5:46 on the summer clock.
+            Assert.InRange(Minutes(G.Content_Daily_Times(New Date(2025, 7, 17), Gate.M_Ashkenazi, Place(G, "Jerusalem", "Israel"), 1), "זריחה"), 343, 349)
+        Finally
+            ModCalculateZmanim.myDllClock = cClock.Winter
+        End Try
+    End Sub
+
 End Class
