@@ -1,5 +1,5 @@
 ''' <summary>
-''' The zmanim editor's dialogs, opened by their buttons, and the options' hidden switch.
+''' The zmanim editor, its dialogs opened by their buttons, and the options' hidden switch.
 ''' </summary>
 Public Class DialogTests
 
@@ -102,5 +102,27 @@ Public Class DialogTests
                    Assert.Equal(Not Before, ModCalculateZmanim.דוד_סופר)
                    GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Label, {EventArgs.Empty})
                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EditorKeepsTheFileSettingsItDoesNotTouch()
+        WithEditor(Sub(Editor)
+                       Editor.prFileInfo = "ירושלים | Israel | False | Fixed | False | False | False"
+                       Assert.False(Editor.chkConsiderSunDistance.Checked)
+                       Editor.chkShortTimeString.Focus()
+                       Editor.chkShortTimeString.Checked = True
+                       Dim Err As Boolean
+                       Assert.Equal({"True", "False"}, {ModCalculateZmanim.GetZmanimFileProperty("4_ShortTimeString", Editor.prFileInfo, Err), ModCalculateZmanim.GetZmanimFileProperty("6_Consider_Sun_Distance", Editor.prFileInfo, Err)})
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AddedZmanIsTheSelectedOne()
+        WithEditor(Sub(Editor)
+                       Dim Count = Editor.lstZmanim.Items.Count
+                       Editor.tsbAddZman.PerformClick()
+                       Assert.Equal(Count + 1, Editor.lstZmanim.Items.Count)
+                       Assert.Equal(2, Editor.lstZmanim.SelectedIndex)
+                   End Sub)
     End Sub
 End Class

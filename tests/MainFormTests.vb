@@ -30,11 +30,7 @@ Public Class MainFormTests
 
     <Fact>
     Public Sub DailyTableHasOneRowPerZmanAndFollowsThePlace()
-        Ui.Run(Sub()
-                   Dim F = Ui.Main()
-                   F.conLicense_Stage = 1
-                   Ui.SetLicenceFlag(True)
-                   Try
+        Licensed(Sub(F)
                        F.ConCivilDate = ModCivilDate.CivilDate(2025, 1, 17, 12)
                        Dim Grid = F.ucTables1.dgTable
                        ' A Friday: every row of the default method shows, candle lighting included.
@@ -47,15 +43,26 @@ Public Class MainFormTests
                        Assert.Equal("ניו יורק", F.conMainLocation.HebName)
                        Assert.Equal("7:17", Cell(Grid, "זריחה"))
                        Assert.Equal("16:56", Cell(Grid, "שקיעה"))
+                   End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Runs Check at the premium stage with the library's flag set, then puts back the daily view
+    ''' and Jerusalem.
+    ''' </summary>
+    Private Shared Sub Licensed(Check As Action(Of SelroTra.frmMain))
+        Ui.Run(Sub()
+                   Dim F = Ui.Main()
+                   F.conLicense_Stage = 1
+                   Ui.SetLicenceFlag(True)
+                   Try
+                       Check(F)
                    Finally
-                       BackToJerusalem(F)
+                       F.conViewOption = "זמנים יומי"
+                       F.conMainLocation = PlaceDataByNumber(0)
                        Ui.SetLicenceFlag(False)
                    End Try
                End Sub)
-    End Sub
-
-    Private Shared Sub BackToJerusalem(F As SelroTra.frmMain)
-        F.conMainLocation = PlaceDataByNumber(0)
     End Sub
 
     <Fact>
@@ -89,6 +96,46 @@ Public Class MainFormTests
                    F.conLicense_Stage = 1
                    F.ConCivilDate = ModCivilDate.CivilDate(Far.Year, Far.Month, Far.Day + If(Far.Day > 27, -1, 1), 12)
                    Assert.NotSame(Shown, F.ucTables1.dgTable.DataSource)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub HamodiaViewsGiveEveryListedPlaceItsOwnRow()
+        Licensed(Sub(F)
+                       F.ConCivilDate = ModCivilDate.CivilDate(2025, 1, 17, 12)
+                       F.conViewOption = "זמנים המודיע יומי"
+                       Dim Rows = F.ucTables1.dgTable.Rows.Cast(Of DataGridViewRow)().ToDictionary(Function(R) R.Cells(0).Value.ToString)
+                       ' A place missing from the table would stop on a message box and repeat Jerusalem.
+                       Assert.Equal(34, Rows.Count)
+                       Dim Times = Function(Name As String) String.Join(" ", Rows(Name).Cells.Cast(Of DataGridViewCell)().Skip(1).Select(Function(C) C.Value))
+                       Assert.NotEqual(Times("Sydney"), Times("Manchester"))
+                       F.conViewOption = "המודיע בצרפתית יומי"
+                       Assert.Equal(11, F.ucTables1.dgTable.Rows.Cast(Of DataGridViewRow)().Select(Function(R) R.Cells(0).Value).Distinct().Count())
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PlacesListKeepsEveryPlaceAfterTheChabadView()
+        Licensed(Sub(F)
+                       F.conViewOption = "לוח חב״ד יומי"
+                       Assert.Equal(SelroTra.ModPublics.DtLocations.Rows.Count, F.cmbLocations.Items.Count)
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub StatusLineFollowsTheAutomaticClockAcrossTheYear()
+        Ui.Run(Sub()
+                   Dim F = Ui.Main()
+                   Dim Clock = F.conClock
+                   Try
+                       F.conClock = 2
+                       F.ConCivilDate = ModCivilDate.CivilDate(2025, 1, 15, 12)
+                       Assert.Contains("שעון חורף", Ui.Find(Of Label)(F, "lblState").Text)
+                       F.ConCivilDate = ModCivilDate.CivilDate(2025, 7, 15, 12)
+                       Assert.Contains("שעון קיץ", Ui.Find(Of Label)(F, "lblState").Text)
+                   Finally
+                       F.conClock = Clock
+                   End Try
                End Sub)
     End Sub
 End Class

@@ -660,10 +660,8 @@ CheckSameName:
         If Password <> Password_Chabad Then Return Nothing
 
         Dim m As PlaceProperties = PlaceDataByNumber(17)
-        Dim DV As DataView = dtLocations.DefaultView
-
-        ' Sort and RowFilter are set on the shared DefaultView of dtLocations, so they stay in
-        ' force for any other code that reads that view.
+        ' A view of its own: the caller's DefaultView keeps its sort and filter.
+        Dim DV As New DataView(dtLocations)
         DV.Sort = "Hebrew"
         DV.RowFilter = "Chabad = '*'"
 

@@ -30,7 +30,7 @@ Partial Public Class FrmEditZmanimTable
         End Get
         Set(value As String)
             DtZmanim.TableName = value
-            ' One flag is shared by all six reads below.
+            ' One flag is shared by all seven reads below.
             Dim ErrorOccured As Boolean = False
             With ucFileLocation1
                 .prRegion = GetZmanimFileProperty("1_Region", value, ErrorOccured)
@@ -44,6 +44,7 @@ Partial Public Class FrmEditZmanimTable
                 ' read as True, False or a number.
                 chkShortTimeString.Checked = GetZmanimFileProperty("4_ShortTimeString", value, ErrorOccured)
                 chkSpecialAlt.Checked = GetZmanimFileProperty("5_SpecialAlt", value, ErrorOccured)
+                chkConsiderSunDistance.Checked = GetZmanimFileProperty("6_Consider_Sun_Distance", value, ErrorOccured)
             End With
 
         End Set

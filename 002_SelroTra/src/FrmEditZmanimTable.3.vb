@@ -372,14 +372,10 @@ Partial Public Class FrmEditZmanimTable
     Private Sub BtnNewZman_Click(sender As Object, e As EventArgs) Handles tsbAddZman.Click
         ' With nothing selected, SelectedIndex is -1 and the new row goes to position 0. Otherwise
         ' it lands just below the selection: with row 2 selected, the new row goes to 3.
-        dtZmanim.Rows.InsertAt(ModCalculateZmanim.GetDefaultZmanimRow(dtZmanim), lstZmanim.SelectedIndex + 1)
-        ' If the list already had rows, moving down one selects the new row. A list that was empty
-        ' now holds one row, at 0.
-        If lstZmanim.Items.Count > 1 Then
-            lstZmanim.SelectedIndex += 1
-        Else
-            lstZmanim.SelectedIndex = 0
-        End If
+        ' The new row is then selected by its index (Mono's list drops the selection on InsertAt).
+        Dim NewIndex As Integer = lstZmanim.SelectedIndex + 1
+        dtZmanim.Rows.InsertAt(ModCalculateZmanim.GetDefaultZmanimRow(dtZmanim), NewIndex)
+        lstZmanim.SelectedIndex = NewIndex
         ZmanimTableChangedDll = True
     End Sub
 

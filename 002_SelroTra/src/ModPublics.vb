@@ -74,12 +74,26 @@ Module ModPublics
         With dg.DefaultCellStyle
             .Font = New Font(.Font.Name, .Font.Size * 1.1F, .Font.Style)
         End With
+        FitTableToFont(dg)
+    End Sub
+
+    ''' <summary>
+    ''' Mono keeps the rows' height and the columns' width when the font changes (its row autosize is
+    ''' a few pixels lower than the font's line) and then draws no text in the rows.
+    ''' </summary>
+    Private Sub FitTableToFont(dg As DataGridView)
+        dg.RowTemplate.Height = dg.DefaultCellStyle.Font.Height + 6
+        For Each R As DataGridViewRow In dg.Rows
+            R.Height = dg.RowTemplate.Height
+        Next
+        If dg.ColumnCount > 2 Then Set_Columns_Width(dg, False)
     End Sub
 
     Public Sub DataGridFontSizeMinus(dg As DataGridView)
         With dg.DefaultCellStyle
             .Font = New Font(.Font.Name, .Font.Size / 1.1F, .Font.Style)
         End With
+        FitTableToFont(dg)
     End Sub
 
     ''' <summary>

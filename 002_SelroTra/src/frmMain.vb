@@ -100,6 +100,7 @@ Public Class frmMain
             For Each D As ucOneDay In ucDailyCal1.ucMonthlyCal1.DaysArr
                 D.conDayNameProperties = value
             Next
+            ucDailyCal1.ucMonthlyCal1.Refresh_Monthly_Sch()
         End Set
     End Property
 
@@ -153,6 +154,7 @@ Public Class frmMain
             myCivilDate = value
             ucDailyCal1.conCivilDate = value
             UcHebGreDatePicker1.prJD = CivilDateToJD(value, ML.nTimeZone + ML.nSummer)
+            SetLblStateText()
             InCivilDate = False
         End Set
     End Property
@@ -333,7 +335,7 @@ Public Class frmMain
         UcHebGreDatePicker1 = New UcHebGreDatePicker
         pnlTop.Controls.AddRange({cmbViews, cmbLocations, UcHebGreDatePicker1})
 
-        lblState = New Label With {.Dock = DockStyle.Bottom, .Height = 22, .TextAlign = ContentAlignment.MiddleRight}
+        lblState = New Label With {.Name = "lblState", .Dock = DockStyle.Bottom, .Height = 22, .TextAlign = ContentAlignment.MiddleRight}
         ucDailyCal1 = New ucDailyCal With {.Dock = DockStyle.Fill}
         Controls.AddRange({ucDailyCal1, pnlTop, lblState})
     End Sub
