@@ -821,7 +821,7 @@ Public Module ModAstroFunction
         Dim mT(2) As Double
         ' With no setting, only transit (index 0) is refined, because Kod limits the loop.
         If Delta = NoSetting Then
-            UTtransit = Delta
+            UTsetting = Delta
             UTrising = Delta
             Kod = 0
         Else
@@ -855,8 +855,10 @@ Public Module ModAstroFunction
             Next cNum
         Next Loops
         UTtransit = dt + mT(0)
-        UTrising = dt + mT(1)
-        UTsetting = dt + mT(2)
+        If Delta <> NoSetting Then
+            UTrising = dt + mT(1)
+            UTsetting = dt + mT(2)
+        End If
     End Sub
 
     ''' <summary>
@@ -917,7 +919,7 @@ Public Module ModAstroFunction
         Dim T As Double
         T = (ET - 2451545.0) / 36525
         ' Mean obliquity in degrees. T counts centuries from JD 2451545.0.
-        Obliquity = 23.444846666666667 - 0.013004166666666666 * T - 1.638888888888889E-07 * T ^ 2 + 5.036111111111111E-07 * T ^ 3
+        Obliquity = 23.439291111111111 - 0.013004166666666666 * T - 1.638888888888889E-07 * T ^ 2 + 5.036111111111111E-07 * T ^ 3
     End Function
     Dim SunLongLastValue As Double, SunLongLastJD As Double
     Public Function SunLong(ByVal dJulianDate As Double) As Double
@@ -1025,7 +1027,7 @@ Public Module ModAstroFunction
 
     Public Function EarthRadius(ByVal Latitude As Single) As Double
         Dim R As Double
-        R = 6378.14 * (0.9983271 + 0.0016764 * Cosine(2 * Latitude) - 0.0000035 * Math.Cos(4 * Latitude))
+        R = 6378.14 * (0.9983271 + 0.0016764 * Cosine(2 * Latitude) - 0.0000035 * Cosine(4 * Latitude))
         EarthRadius = R
     End Function
 
