@@ -748,7 +748,12 @@ Public Module ModCalculateZmanim
                     End If
 
                 ElseIf Consider_Sun_Distance Then
-                    Av.SetOrRiseAltitude += Sun_Angular_Radius_Diff(JD)
+                    Select Case Av.Type
+                        Case Av_Dawn_Relative_Mintues, Av_Nightfall_Relative_Minutes, Av_Yesterday_Sunset, Av_Dawn_Fixed_Minutes, Av_Nightfall_Fixed_Minutes
+                            ' These types pass Av to a recursive call, which adds the correction itself.
+                        Case Else
+                            Av.SetOrRiseAltitude += Sun_Angular_Radius_Diff(JD)
+                    End Select
                 End If
                 Dim HH As Single = TP.iHeight
                 Select Case .Type
@@ -774,7 +779,7 @@ Public Module ModCalculateZmanim
                                 Case Av_SpecialSunrise
                                     JD_Civil = J1900 + TimeString_To_Hour(strArray(1).Replace("AM", "")) / 24
                                 Case Av_SpecialSunSet
-                                    JD_Civil = J1900 + 12 + TimeString_To_Hour(strArray(2).Replace("PM", "")) / 24
+                                    JD_Civil = J1900 + 12 / 24 + TimeString_To_Hour(strArray(2).Replace("PM", "")) / 24
                             End Select
                         Else
                             JD_Civil = J1900
@@ -1192,8 +1197,6 @@ Public Module ModCalculateZmanim
         If Last_Location_Str = Location_Name_Str And Last_Region_Str = oRegion Then
             Return Last_LocationProperties
         End If
-        Last_Location_Str = Location_Name_Str
-        Last_Region_Str = oRegion
         If NewPlace = False Then
 
             Dim LocationIndex As Short
@@ -1226,6 +1229,8 @@ Public Module ModCalculateZmanim
                         myPlace.sRegion = .Item("Region")
                         Err = False
                         LocationNameErr = ""
+                        Last_Location_Str = Location_Name_Str
+                        Last_Region_Str = oRegion
                         Last_LocationProperties = myPlace
                         Return myPlace
 
@@ -1266,9 +1271,6 @@ Public Module ModCalculateZmanim
         If Last_Location_Str = Location_Name_Str And Last_Region_Str = oRegion Then
             Return Last_LocationProperties
         End If
-        Last_Location_Str = Location_Name_Str
-        Last_Region_Str = oRegion
-
         Dim LocationIndex As Short
 
         For LocationIndex = 0 To DtLocations2020.Rows.Count - 1
@@ -1295,6 +1297,8 @@ Public Module ModCalculateZmanim
                     myPlace.sRegion = .Item("Region")
                     Err = False
                     LocationNameErr = ""
+                    Last_Location_Str = Location_Name_Str
+                    Last_Region_Str = oRegion
                     Last_LocationProperties = myPlace
                     Return myPlace
                 End If
