@@ -46,7 +46,7 @@ Public Module ModFiles
     Function DataSetToJSON(ByVal ds As DataSet) As String
         Dim dict As New Dictionary(Of String, Object)()
         For Each dt As DataTable In ds.Tables
-            Dim arr(dt.Rows.Count) As Object
+            Dim arr(dt.Rows.Count - 1) As Object
             For i As Integer = 0 To dt.Rows.Count - 1
                 Dim dr As DataRow = dt.Rows(i)
                 arr(i) = dr.ItemArray
@@ -118,7 +118,7 @@ Public Module ModFiles
     ''' </summary>
     Function CheckFileDim(ByVal FI As FileInfo, ByRef ImageSize As System.Drawing.Size) As Boolean
         Try
-            Dim b As System.Windows.Media.Imaging.BitmapFrame = System.Windows.Media.Imaging.BitmapFrame.Create(New Uri(("file:///" + FI.FullName.Replace(" ", "%2520")).Replace("\", "/")), System.Windows.Media.Imaging.BitmapCreateOptions.DelayCreation, System.Windows.Media.Imaging.BitmapCacheOption.None)
+            Dim b As System.Windows.Media.Imaging.BitmapFrame = System.Windows.Media.Imaging.BitmapFrame.Create(New Uri(("file:///" + FI.FullName.Replace(" ", "%20")).Replace("\", "/")), System.Windows.Media.Imaging.BitmapCreateOptions.DelayCreation, System.Windows.Media.Imaging.BitmapCacheOption.None)
             ImageSize.Width = b.PixelWidth
             ImageSize.Height = b.PixelHeight
             Return ImageSize.Width <= 4000 And ImageSize.Height <= 4000
@@ -159,7 +159,7 @@ Public Module ModFiles
             For c = 0 To DV.Table.Columns.Count - 1
                 If DV.Table.Columns(c).ColumnName <> WithoutCol1 And DV.Table.Columns(c).ColumnName <> WithoutCol2 Then
                     Dim newStr As String
-                    If DV.Table.Columns(c).DataType Is GetType(DateTime) Then
+                    If DV.Table.Columns(c).DataType Is GetType(DateTime) AndAlso Not IsDBNull(DV(R)(c)) Then
                         newStr = ConvertDateToString(CDate(DV(R)(c)))
                     Else
                         newStr = DV(R)(c).ToString
@@ -374,6 +374,11 @@ Public Module ModFiles
             Return True
         Catch ex As Exception
             ex = ex
+            Try
+                conn.Close()
+            Catch ex1 As Exception
+                ex1 = ex1
+            End Try
             Return False
         End Try
     End Function
@@ -549,7 +554,7 @@ Public Module ModFiles
                 If File.Exists(filename) Then
                     File.Delete(filename)
                 End If
-                excelWorkBook.SaveAs(filename, excelApp.XlFileFormat.xlExcel8)
+                excelWorkBook.SaveAs(filename, Microsoft.Office.Interop.Excel.XlFileFormat.xlExcel8)
                 excelWorkBook.Close()
                 excelApp.Workbooks.Close()
                 Return True
@@ -557,6 +562,9 @@ Public Module ModFiles
         Catch ex As Exception
             MsgBox(ex.Message)
             Return False
+        Finally
+            excelApp.DisplayAlerts = False
+            excelApp.Quit()
         End Try
     End Function
     ''' <summary>
@@ -611,17 +619,20 @@ Public Module ModFiles
                 If File.Exists(filename) Then
                     File.Delete(filename)
                 End If
-                excelWorkBook.SaveAs(filename, Microsoft.Office.Interop.Excel.XlFileFormat.xlAddIn)
+                excelWorkBook.SaveAs(filename, If(Path.GetExtension(filename).ToLower = ".xls", Microsoft.Office.Interop.Excel.XlFileFormat.xlExcel8, Microsoft.Office.Interop.Excel.XlFileFormat.xlWorkbookDefault))
                 If ShowExcelSheet Then
                     excelApp.Workbooks.Open(filename)
                     excelApp.Visible = True
                 Else
                     excelApp.Workbooks.Close()
+                    excelApp.Quit()
                 End If
                 Return True
             End With
         Catch ex As Exception
             MsgBox(ex.Message)
+            excelApp.DisplayAlerts = False
+            excelApp.Quit()
             Return False
         End Try
     End Function
@@ -673,7 +684,7 @@ Public Module ModFiles
 
         Dim dtImportExcel As New DataTable
 
-        If Filename.Trim = "" Then Return dtImportExcel
+        If Filename.Trim = "" Then xlApp.Quit() : Return dtImportExcel
 
 
         Try
@@ -690,6 +701,8 @@ Public Module ModFiles
 
         Catch ex As Exception
             MsgBox(ex.Message & vbNewLine & "Filename: " & Filename)
+            xlApp.Workbooks.Close()
+            xlApp.Quit()
             Return dtImportExcel
         End Try
 
@@ -740,6 +753,7 @@ Public Module ModFiles
 
         ' we are done with this
         xlApp.Workbooks.Close()
+        xlApp.Quit()
         xlApp = Nothing
 
         Return dtImportExcel
@@ -782,8 +796,8 @@ Public Module ModFiles
         Try
 
             If Name.Contains(" ") Then
-                ReplaceSpaceWith_ = dirName & "\" & Name.Replace(" ", "_")
                 FileIO.FileSystem.RenameFile(FileName, Name.Replace(" ", "_"))
+                ReplaceSpaceWith_ = dirName & "\" & Name.Replace(" ", "_")
             End If
         Catch ex As Exception
             MsgBox("ReplaceSpaceWith_ " & vbNewLine & ex.Message)
@@ -873,7 +887,7 @@ Public Module ModFiles
 
         Dim delimiter As String = ","
         'For each row
-        cols = Split(lines(0), delimiter)  'and comma delimited
+        cols = SplitOutsideQuotes(lines(0), delimiter)  'and comma delimited
         Dim c As Int16
         For c = 0 To cols.Length - 1
             dt.Columns.Add()
@@ -905,7 +919,7 @@ Public Module ModFiles
                 lines(R) = lines(R).Replace("<b>", "")
                 lines(R) = lines(R).Replace("</b>", "")
                 Dim Values() As String
-                Values = Split(lines(R), delimiter)
+                Values = SplitOutsideQuotes(lines(R), delimiter)
                 Dim NewRow As DataRow
                 NewRow = dt.NewRow()
                 For i As Int16 = 0 To cols.Length - 1
@@ -930,6 +944,22 @@ Public Module ModFiles
         Return dt
     End Function
 
+
+    Private Function SplitOutsideQuotes(ByVal Line As String, ByVal Delimiter As String) As String()
+        Dim Parts As New List(Of String)
+        Dim Start As Integer = 0
+        Dim InQuotes As Boolean = False
+        For k As Integer = 0 To Line.Length - 1
+            If Line.Chars(k) = """"c AndAlso (InQuotes OrElse k = Start OrElse Line.Chars(k - 1) = """"c) Then
+                InQuotes = Not InQuotes
+            ElseIf Not InQuotes AndAlso String.CompareOrdinal(Line, k, Delimiter, 0, Delimiter.Length) = 0 Then
+                Parts.Add(Line.Substring(Start, k - Start))
+                Start = k + Delimiter.Length
+            End If
+        Next
+        Parts.Add(Line.Substring(Start))
+        Return Parts.ToArray()
+    End Function
 
     ''' <summary>
     ''' Reads the layout written by ConvertDataTableToString_Old: header line, type-name line, then
@@ -1019,7 +1049,7 @@ Public Module ModFiles
                                 NewRow.Item(j) = Values(j)
                             End If
                         End If 'Not empty cell
-                        NewRow.Item(j) = NewRow.Item(j).ToString
+                        If Not IsDBNull(NewRow.Item(j)) Then NewRow.Item(j) = NewRow.Item(j).ToString
 
                     End If ' column Ubound
 
@@ -1367,7 +1397,7 @@ Public Module ModFiles
                 str = str & vbNewLine
                 For c = 0 To DT.Columns.Count - 1
                     Dim newStr As String
-                    If DT.Columns(c).DataType Is GetType(DateTime) Then
+                    If DT.Columns(c).DataType Is GetType(DateTime) AndAlso Not IsDBNull(DT.Rows(R)(c)) Then
                         newStr = ConvertDateToStr(CDate(DT.Rows(R)(c)), "dmy")
                     Else
                         newStr = DT.Rows(R)(c).ToString
@@ -1410,7 +1440,7 @@ Public Module ModFiles
                 str = str & vbNewLine
                 For c = 0 To DT.Columns.Count - 1
                     Dim newStr As String
-                    If DT.Columns(c).DataType Is GetType(DateTime) Then
+                    If DT.Columns(c).DataType Is GetType(DateTime) AndAlso Not IsDBNull(DT.Rows(R)(c)) Then
                         newStr = ConvertDateToStr(CDate(DT.Rows(R)(c)), "dmy")
                     Else
                         newStr = DT.Rows(R)(c).ToString
@@ -1450,7 +1480,7 @@ Public Module ModFiles
                 str = str & vbNewLine
                 For c = 0 To DT.Columns.Count - 1
                     Dim newStr As String
-                    If DT.Columns(c).DataType Is GetType(DateTime) Then
+                    If DT.Columns(c).DataType Is GetType(DateTime) AndAlso Not IsDBNull(DT.Rows(R)(c)) Then
                         newStr = ConvertDateToStr(CDate(DT.Rows(R)(c)), "dmy")
                     Else
                         newStr = DT.Rows(R)(c).ToString
@@ -1774,7 +1804,7 @@ Public Module ModFiles
                 row_Str = ""
                 For c = 0 To DT.Columns.Count - 1
                     Dim newStr As String
-                    If DT.Columns(c).DataType Is GetType(DateTime) Then
+                    If DT.Columns(c).DataType Is GetType(DateTime) AndAlso Not IsDBNull(DT.Rows(R)(c)) Then
                         newStr = ConvertDateToStr(CDate(DT.Rows(R)(c)), "dmy")
                     Else
                         newStr = DT.Rows(R)(c).ToString
@@ -1809,7 +1839,7 @@ Public Module ModFiles
     ''' marker text within the first 11 lines, then reads the 30 lines after it into rows 1 to 30.
     ''' Row 0 is never filled.
     ''' </summary>
-    Public Sub ReadDataFileTabDelimited(ByVal FileName As String, ByRef DataArr As String(,), ByVal ErrorCase As Boolean)
+    Public Sub ReadDataFileTabDelimited(ByVal FileName As String, ByRef DataArr As String(,), ByRef ErrorCase As Boolean)
 
         ReDim DataArr(35, 14)
         On Error GoTo L0
@@ -2018,6 +2048,8 @@ L0:
             Catch ex As Exception
                 If ShowMsgBox Then
                     If MsgBox(ex.Message & vbNewLine & "SaveUnicodeTextFile" & vbNewLine & FileName & vbNewLine & "Try again?", MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then Exit While
+                Else
+                    Exit While
                 End If
             End Try
         End While

@@ -10,6 +10,7 @@ Public Enum XlFileFormat
     xlAddIn = 18
     xlExcel7 = 39
     xlExcel8 = 56
+    xlWorkbookDefault = 51
 End Enum
 
 ''' <summary>
@@ -22,8 +23,8 @@ Public Class Application
     ''' <summary>There is no window, so this is only remembered.</summary>
     Public Property Visible As Boolean
 
-    ''' <summary>Lets a caller reach the enumeration through the application, as in excelApp.XlFileFormat.xlExcel8.</summary>
-    Public Property XlFileFormat As XlFileFormat
+    ''' <summary>There are no alerts to show, so this is only remembered.</summary>
+    Public Property DisplayAlerts As Boolean
 
     Public ReadOnly Property Workbooks As Workbooks
         Get
