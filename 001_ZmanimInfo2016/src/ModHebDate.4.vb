@@ -278,7 +278,7 @@ Partial Public Module ModHebDate
         End Try
 
         Try
-            If Temp2.Length > 18 Then
+            If Temp2.Length > 17 Then
                 DayNamePro.GeshamimChool = CBool(Temp2(17))
             End If
         Catch ex As Exception
