@@ -350,14 +350,14 @@ Partial Public Module ModHebDate
                             If Chool = True Then PlagStr = "אסרו חג"
                         Case 26 'Start of Yom Hashoah
                             If Not DayNamePro1.Zioni = True Then Exit Select
-                            ' The label falls on 27 Nisan unless that day is Saturday or Sunday.
+                            ' The label falls on 27 Nisan unless that day is Friday, Saturday or Sunday.
                             ' Otherwise a Thursday 26 or a Monday 28 carries it.
                             If Wd = FirstDayOfWeek.Thursday Then
                                 PlagStr = "יום הזכרון לשואה ולגבורה"
                             End If
                         Case 27 'Start of Yom Hashoah
                             If Not DayNamePro1.Zioni = True Then Exit Select
-                            If Not Wd = FirstDayOfWeek.Saturday And Not Wd = FirstDayOfWeek.Sunday Then
+                            If Not Wd = FirstDayOfWeek.Friday And Not Wd = FirstDayOfWeek.Saturday And Not Wd = FirstDayOfWeek.Sunday Then
                                 PlagStr = "יום הזכרון לשואה ולגבורה"
                             End If
                         Case 28 'Start of Yom Hashoah
