@@ -669,7 +669,7 @@ Partial Public Module ModHebDate
                             ' parasha text. It is cut off there and listed as the next book.
                             If Result.Contains("/Shekalim") Then
                                 Result = Result.Replace("/Shekalim", "")
-                                Result = "Sefer A - " & Result
+                                If Not Result.StartsWith("Sefer A - ") Then Result = "Sefer A - " & Result
                                 Result = Result & vbCrLf & SeferB & " Shekalim" & " (Shemot 30,11)"
                             End If
 
@@ -687,7 +687,7 @@ Partial Public Module ModHebDate
 
                             If Result.Contains("/Hachodesh") Then
                                 Result = Result.Replace("/Hachodesh", "")
-                                Result = "Sefer A - " & Result
+                                If Not Result.StartsWith("Sefer A - ") Then Result = "Sefer A - " & Result
                                 Result = Result & vbCrLf & SeferB & " Hachodesh" & " (Shemot 12,1)"
                             End If
                         Else
@@ -696,7 +696,7 @@ Partial Public Module ModHebDate
                             ' blank.
                             If Result.Contains("שקלים") Then
                                 Result = Result.Replace(" שקלים", "")
-                                Result = "ספר א' - " & Result
+                                If Not Result.StartsWith("ספר א' - ") Then Result = "ספר א' - " & Result
                                 Result = Result & vbCrLf & SeferB & "שקלים" & " (שמות ל,יא)"
                             End If
                             If Result.Contains("זכור") Then
@@ -711,7 +711,7 @@ Partial Public Module ModHebDate
                             End If
                             If Result.Contains("החודש") Then
                                 Result = Result.Replace(" החודש", "")
-                                Result = "ספר א' - " & Result
+                                If Not Result.StartsWith("ספר א' - ") Then Result = "ספר א' - " & Result
                                 Result = Result & vbCrLf & SeferB & "החודש" & " (שמות יב,א)"
                             End If
                         End If
