@@ -295,6 +295,7 @@ Partial Public Module ModHebDate
             With MyHebDate
                 ' In a leap year, months after 6 are shifted down one. This makes the cases below
                 ' use common-year numbers: 7 Nisan, 9 Sivan, 11 Av.
+                WeekHagName = HebDateToDay(MyHebDate, 2)
                 If IsLeap(.Year) And .Month > 6 Then .Month -= 1
 
                 Select Case .Month
@@ -321,7 +322,6 @@ Partial Public Module ModHebDate
                         If .Day = 6 Then HagName = "א׳ דשבועות"
                         If .Day = 7 And Chool = True Then HagName = "ב׳ דשבועות"
                     Case 11 'אב
-                        WeekHagName = HebDateToDay(MyHebDate, 2)
                         ' Weekday 7 is Saturday and 1 is Sunday. When the 9th falls on Saturday,
                         ' the fast is named on the 10th.
                         If .Day = 9 And WeekHagName <> 7 Then HagName = "צום תשעה באב"
