@@ -503,7 +503,7 @@ Public Module ModLimudim
         Select Case Details
             Case "מסכת"
                 RoShort = TmpStartWeek.Name1
-                If TmpStartWeek.Name1 <> TmpEndWeek.Name1 Then RoShort &= "-" & TmpEndWeek.Name2
+                If TmpEndWeek.Name2.Trim <> "" And TmpStartWeek.Name1 <> TmpEndWeek.Name2.Trim Then RoShort &= "-" & TmpEndWeek.Name2.Trim
             Case Else
                 RoShort = TmpStartWeek.Name1 & " " & TmpStartWeek.Pereq1 & "," & TmpStartWeek.Mishna1
                 If Not שתי_שורות Then
@@ -747,7 +747,7 @@ Public Module ModLimudim
             MishnaYomitStrings.Pereq1 = MishnaData1(C - 1).Pereq.Trim
             MishnaYomitStrings.Mishna1 = Gim(CShort(MishnaData1(C - 1).NumMishnayot), False)
         Else
-            MishnaYomitStrings.Name1 = MishnaData1(C).Name.Trim
+            MishnaYomitStrings.Name1 = MishnaData1(C).Name.Trim.Replace(Chr(34), "״")
             MishnaYomitStrings.Pereq1 = MishnaData1(C).Pereq.Trim
             MishnaYomitStrings.Mishna1 = Gim(A, False)
         End If
