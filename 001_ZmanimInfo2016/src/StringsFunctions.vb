@@ -111,6 +111,7 @@ Public Module StringsFunctions
                     P += ("&nbsp;").Length - 1
             End Select
             rtf.SelectedText = toWrite
+            html &= toWrite
             P += 1
         Loop
         Return "<!DOCTYPE HTML PUBLIC "" -// W3C // DTD HTML 4.0 Transitional//EN"" > " + html & String.Format("</span></div>{0}</body>{0}</html>", vbNewLine)
@@ -140,7 +141,7 @@ Public Module StringsFunctions
         Try
             Dim DateOnly() As String = Split(DateTime(0), "/")
             Dim TimeOnly() As String = Split(DateTime(1), ":")
-            String_To_DateTime = New DateTime(Val(DateOnly(0)), Val(DateOnly(1)), Val(DateOnly(2)), Val(TimeOnly(0)), Val(TimeOnly(1)), Val(TimeOnly(2)))
+            String_To_DateTime = New DateTime(Val(DateOnly(2)), Val(DateOnly(1)), Val(DateOnly(0)), Val(TimeOnly(0)), Val(TimeOnly(1)), Val(TimeOnly(2)))
         Catch ex As Exception
             String_To_DateTime = New DateTime(2000, 1, 1, 0, 0, 0)
         End Try
@@ -329,7 +330,7 @@ Public Module StringsFunctions
             If Str = "" Then Return Str
             With Str
                 ' Only one trailing CRLF is removed.
-                If .Substring(.Length - 2, 2) = vbCrLf Then
+                If .EndsWith(vbCrLf, StringComparison.Ordinal) Then
                     Return .Substring(0, .Length - 2)
                 Else
                     Return .ToString
@@ -418,14 +419,16 @@ Public Module StringsFunctions
     Public Function TimeStrToTimeSpan(ByVal TimeStr As String) As TimeSpan
         TimeStr = TimeStr.ToLower
         Dim Extra As Short = 0 ' 12 in Pm
+        Dim Am As Boolean = False
         ' "am" and "pm" are removed before the single letters so no stray "m" is left. Any other
         ' "a" or "p" in the string is removed as well.
-        If TimeStr.Contains("am") Then TimeStr = TimeStr.Replace("am", "")
-        If TimeStr.Contains("a") Then TimeStr = TimeStr.Replace("a", "")
+        If TimeStr.Contains("am") Then TimeStr = TimeStr.Replace("am", "") : Am = True
+        If TimeStr.Contains("a") Then TimeStr = TimeStr.Replace("a", "") : Am = True
         ' pm adds 12 to the hour, so "8:45pm" gives 20:45:00, while "12" gives 12:00:00.
         If TimeStr.Contains("pm") Then TimeStr = TimeStr.Replace("pm", "") : Extra = 12
         If TimeStr.Contains("p") Then TimeStr = TimeStr.Replace("p", "") : Extra = 12
         Dim Arr() As String = TimeStr.Split(":")
+        If Val(Arr(0)) = 12 AndAlso (Extra = 12 OrElse Am) Then Extra -= 12
         Select Case Arr.Length
             Case 1
                 Return New TimeSpan(Extra + Val(Arr(0)), 0, 0)
@@ -522,7 +525,7 @@ Public Module StringsFunctions
             Ipe = Ips
             Ipe = InStr(Ipe + 1, LongString, " ")
             If Ipe = 0 Then b = Mid(LongString, Ips + 1, Len(LongString) - Ips) : Exit Sub
-            b = Mid(LongString, Ips + 1, Ipe - Ips)
+            b = Mid(LongString, Ips + 1, Ipe - Ips - 1)
             c = Mid(LongString, Ipe + 1, Len(LongString) - Ipe)
         End If
     End Sub
