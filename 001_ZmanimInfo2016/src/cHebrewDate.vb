@@ -40,7 +40,7 @@ Public Class cHebrewDate
                 If ShowMsgBox Then MsgBox(CStr(value.Day) & " יום לא חוקי")
                 Exit Property
             End If
-            If value.Month > HebMonthsCount(value.Year) Then
+            If value.Month > HebMonthsCount(value.Year) Or value.Month < 1 Then
                 If ShowMsgBox Then MsgBox(CStr(value.Month) & " חודש לא חוקי")
                 Exit Property
             End If
