@@ -717,7 +717,7 @@ L0:
             Case "dd-mmm-yyyy"
                 MyLdate = A1 & "-" & a2 & "-" & A4
             Case "dd/mm/yy"
-                MyLdate = A1 & "/" & Strings.Format(Lm, "00") & "/" & (Ly Mod 100).ToString
+                MyLdate = A1 & "/" & Strings.Format(Lm, "00") & "/" & Strings.Format(Ly Mod 100, "00")
             Case "dd-mm-yyyy"
                 MyLdate = A1 & "-" & Lm.ToString & "-" & A4
             Case "yyyy-mm-dd"
@@ -730,6 +730,8 @@ L0:
                 MyLdate = a2 & "-" & A1 & "-" & A4
             Case "mmm-dd"
                 MyLdate = a2 & "-" & A1
+            Case "mmm/dd"
+                MyLdate = a2 & "/" & A1
             Case "mmm-yyyy"
                 MyLdate = a2 & " " & A4
             ' An unlisted format gives a zero-padded dd-mm-yyyy, for example "05-03-2020".
@@ -1755,8 +1757,9 @@ L0:
 
     Private Function JdToZmanCivil(ByVal JD As Double, ByVal TP As CSS.PlaceProperties, ByVal ViewOptionProperty As String, ByVal Details As String, ByVal TextLanguage As Byte) As String
         Dim Ly, Lm, Ld As Short
-        Dim Hrs, TimeZone As Single
-        Dim Summer As Short
+        Dim Hrs As Single
+        Dim TimeZone As Single = TP.nTimeZone
+        Dim Summer As Short = CShort(TP.nSummer)
         Dim YearStartJd, YearEndJd As Double
         Dim NewMonth, NewDay, NewMonth2, NewDay2 As Short
         Select Case ViewOptionProperty
