@@ -543,7 +543,7 @@ Module modKiddush
         If HW3 > 180 Then AngleAM = 360 - AngleAM
         EclipHorizon = 180 - AngleA
         ' angle at the sun between the moon and the sun ,KERAN A
-        Dim ArcLA As Double = ArcCosine(Sine(Sundata0.Altitude) * Sine(MoonAltitude) + Cosine(Sundata0.Altitude) * Cosine(MoonAltitude) * Cosine(Daz))
+        Dim ArcLA As Double = ArcCosine(Sine(Sundata0.Altitude) * Sine(Altmoonapparent0) + Cosine(Sundata0.Altitude) * Cosine(Altmoonapparent0) * Cosine(Daz))
         Dim CK As Double = Sine(-Daz) * Cosine(Sundata0.Altitude) / Sine(ArcLA)
         ' Outside -1..1 the arcsine is undefined, so 999 marks the horn angle as unavailable.
         ' Display code formats it like any other number.
@@ -592,7 +592,7 @@ Sight_No_First:
         Dim a As Single = CSng(Cosine(DeSun) * Sine(RaSun - RaMoon))
         Dim b As Single = CSng(Cosine(DeMoon) * Sine(DeSun) - Sine(DeMoon) * Cosine(DeSun) * Cosine(RaSun - RaMoon))
         Dim D As Double
-        D = ArcTangent(a / b)
+        D = Fnw360(RadToDeg(Math.Atan2(a, b)))
         Return D
     End Function
 
@@ -952,7 +952,7 @@ Sight_No_First:
             .Rows(3).Item(2) = "אורך ראשון" : .Rows(3).Item(3) = Format(L1, "###0.00")
             .Rows.Add()
             .Rows(4).Item(0) = "אחוז תאורה" : .Rows(4).Item(1) = Format(light, "##0.0") & "%"
-            .Rows(4).Item(2) = "זווית קרני הירח" : .Rows(4).Item(3) = Format(-Ph, "##0.0")
+            .Rows(4).Item(2) = "זווית קרני הירח" : .Rows(4).Item(3) = Format(Ph, "##0.0")
             .Rows.Add()
             .Rows(5).Item(0) = "רום השמש" : .Rows(5).Item(1) = Format(Altsun, "##0.00")
             .Rows(5).Item(2) = "רום הירח" : .Rows(5).Item(3) = Format(Altmoon, "##0.00")
