@@ -148,7 +148,7 @@ Public Module modLuchotChay
             If Not FileExist(Filename) Then Return False
             OpenSimpleDataTable(Filename, T)
             Dim attributes As FileAttributes = File.GetAttributes(Filename)
-            If (attributes And FileAttributes.Hidden) <> FileAttributes.ReadOnly Then
+            If (attributes And FileAttributes.ReadOnly) <> FileAttributes.ReadOnly Then
                 File.SetAttributes(Filename, (attributes Or FileAttributes.ReadOnly))
             End If
             Return Luchot_Chay_Add_Table_to_Dataset(T, CityName, Region, Year, Set_Or_Rise)
