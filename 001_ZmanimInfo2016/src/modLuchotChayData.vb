@@ -128,7 +128,7 @@ Public Module modLuchotChayData
         End With
         dtLuchotChayData.AcceptChanges()
         dvLuchotChayData = dtLuchotChayData.DefaultView
-        dvLuchotChayData.Sort = SortDvStr1()
+        dvLuchotChayData.Sort = lcd_Rise_Set + " , " + lcd_Location_Code + " , " + lcd_Region + " , " + lcd_CivilYear + " , " + lcd_CivilMonth + " , " + lcd_CivilDay + " ASC"
     End Sub
 
     Sub CreateLocationsCodes()
