@@ -244,19 +244,19 @@ Public Class frmEditLocationRec
         Init_Location_Interface()
         SetLanguage()
         With dvLocations.Item(FrmLocationsList.SelRowIndex)
-            TxtLongitude.Text = .Item("Longitude")
-            TxtLatitude.Text = .Item("Latitude")
-            txtHebrewName.Text = .Item("Hebrew")
-            txtEnglishName.Text = .Item("English")
-            txtTimeZone.Text = .Item("TimeZone")
+            TxtLongitude.Text = .Item("Longitude").ToString
+            TxtLatitude.Text = .Item("Latitude").ToString
+            txtHebrewName.Text = .Item("Hebrew").ToString
+            txtEnglishName.Text = .Item("English").ToString
+            txtTimeZone.Text = .Item("TimeZone").ToString
             ' Val turns an empty, null or non-numeric height into 0.
             TxtPlaceHeight.Text = Val(.Item("PlaceHeight").ToString).ToString
             ' The Chabad flag is stored as "*" when set and as an empty string otherwise.
             chkChabad.Checked = .Item("Chabad").ToString = "*"
-            CmbRegion.Text = .Item("Region")
-            cmbCandleLight.Text = .Item("Candle_Light_Time")
+            CmbRegion.Text = .Item("Region").ToString
+            cmbCandleLight.Text = .Item("Candle_Light_Time").ToString
             lblID.Text = (.Item("ID").ToString)
-            ChkConsiderHeightOnSunset.Checked = .Item("Consider_Height_On_Sunset")
+            ChkConsiderHeightOnSunset.Checked = Not IsDBNull(.Item("Consider_Height_On_Sunset")) AndAlso CBool(.Item("Consider_Height_On_Sunset"))
         End With
 
         DecimalOrMinutes(Not (RbnMinSec.Checked))
@@ -376,8 +376,8 @@ Public Class frmEditLocationRec
         prLoaction.nLatitude = TxtLatitude.Text
         prLoaction.HebName = txtHebrewName.Text
         prLoaction.EngName = txtEnglishName.Text
-        prLoaction.nTimeZone = txtTimeZone.Text
-        prLoaction.iHeight = TxtPlaceHeight.Text
+        prLoaction.nTimeZone = Val(txtTimeZone.Text)
+        prLoaction.iHeight = Val(TxtPlaceHeight.Text)
         prLoaction.ConsiderHeightOnSunset = ChkConsiderHeightOnSunset.Checked
         prLoaction.sRegion = CmbRegion.Text
         prLoaction.Candle_Light_Time = Val(cmbCandleLight.Text)
