@@ -133,6 +133,7 @@ Partial Public Class FrmEditZmanimTable
                 .Items.Add("-----")
                 .Items.Add("-----")
                 .Items.Add("מוצאי שבת\חג")
+                .Items.Add("שבת מברכין")
                 .Items.Add("שבת ראשונה בחודש")
             End With
 
@@ -350,7 +351,7 @@ Partial Public Class FrmEditZmanimTable
         UpdateOtherRecords("BaseTime_Properties", txtBaseTime.Text)
         ' Needs a selected zman, because with SelectedIndex -1 the row lookup throws.
         ' AcceptChanges makes the row's current values its original ones.
-        DtZmanim.Rows(lstZmanim.SelectedIndex).AcceptChanges()
+        If lstZmanim.SelectedIndex >= 0 Then DtZmanim.Rows(lstZmanim.SelectedIndex).AcceptChanges()
     End Sub
 
     Private Sub btnEditStartTime_Click(sender As System.Object, e As System.EventArgs) Handles btnEditStartTime.Click
@@ -358,7 +359,7 @@ Partial Public Class FrmEditZmanimTable
         FrmEditBaseZman.ShowDialog()
         txtStartTime.Text = Convert_BaseTime_To_String(SelBaseTime)
         UpdateOtherRecords("StartTime_Properties", txtStartTime.Text)
-        DtZmanim.Rows(lstZmanim.SelectedIndex).AcceptChanges()
+        If lstZmanim.SelectedIndex >= 0 Then DtZmanim.Rows(lstZmanim.SelectedIndex).AcceptChanges()
     End Sub
 
     Private Sub btnEditEndTime_Click(sender As System.Object, e As System.EventArgs) Handles btnEditEndTime.Click
@@ -366,7 +367,7 @@ Partial Public Class FrmEditZmanimTable
         FrmEditBaseZman.ShowDialog()
         txtEndTime.Text = Convert_BaseTime_To_String(SelBaseTime)
         UpdateOtherRecords("EndTime_Properties", txtEndTime.Text)
-        DtZmanim.Rows(lstZmanim.SelectedIndex).AcceptChanges()
+        If lstZmanim.SelectedIndex >= 0 Then DtZmanim.Rows(lstZmanim.SelectedIndex).AcceptChanges()
     End Sub
 
     Private Sub BtnNewZman_Click(sender As Object, e As EventArgs) Handles tsbAddZman.Click
@@ -538,6 +539,8 @@ Partial Public Class FrmEditZmanimTable
                 cmbSpecialDay.DataBindings.Clear()
                 cmbSpecialDay.DataBindings.Add(New Binding("SelectedIndex", DtZmanim, "Special_Day", True, SourceUpdateMode))
 
+                RemoveHandler .RowChanged, AddressOf OnRowChanged
+                RemoveHandler .RowDeleted, AddressOf OnRowDeleted
                 AddHandler .RowChanged, AddressOf OnRowChanged
                 AddHandler .RowDeleted, AddressOf OnRowDeleted
             End With
@@ -564,10 +567,12 @@ Partial Public Class FrmEditZmanimTable
 
     Private Sub BtnOpen_Click(sender As Object, e As EventArgs) Handles tsbOpen.Click
         frmMain.conZmanimFileName = OpenZmanimFileFun(frmMain.conZmanimFileName)
+        Dim tmpZmanimTableChanged As Boolean = ZmanimTableChangedDll
         ' Passes the opened table's properties to the location control.
         prFileInfo = DtZmanim.TableName
         ' Rebinds because dtZmanim may now refer to another table.
         RefreshBinding()
+        ZmanimTableChangedDll = tmpZmanimTableChanged
         UpdateTitle()
         tsbApply.Enabled = True
         UpdateTitle()
