@@ -144,6 +144,7 @@ Partial Public Class FrmEditZmanimTable
     End Function
 
     Private Sub tsbCopy_Click(sender As Object, e As EventArgs) Handles tsbCopy.Click
+        If lstZmanim.SelectedIndex < 0 Then Exit Sub
         Dim str As String = RowToString(DtZmanim.Rows(lstZmanim.SelectedIndex))
         My.Computer.Clipboard.SetData(DataFormats.Text, str)
         UpdateTitle()
@@ -151,6 +152,7 @@ Partial Public Class FrmEditZmanimTable
 
     Private Sub tsbPaste_Click(sender As Object, e As EventArgs) Handles tsbPaste.Click
         Dim str As String = CType(Clipboard.GetData(DataFormats.Text), String)
+        If str Is Nothing Then Exit Sub
         Dim row As DataRow = StringToRow(str)
         Dim Max As Integer = ModCalculateZmanim.GetMaxID(DtZmanim)
         ' The new ID is one above the table's highest, in four digits: a highest of 12 gives
@@ -158,7 +160,11 @@ Partial Public Class FrmEditZmanimTable
         row("ID") = Format(Max + 1, "0000")
         ' Inserted at the selected index, so the selected row and every row after it move down by
         ' one.
-        DtZmanim.Rows.InsertAt(row, lstZmanim.SelectedIndex)
+        If lstZmanim.SelectedIndex < 0 Then
+            DtZmanim.Rows.Add(row)
+        Else
+            DtZmanim.Rows.InsertAt(row, lstZmanim.SelectedIndex)
+        End If
 
     End Sub
 
@@ -183,7 +189,7 @@ Partial Public Class FrmEditZmanimTable
     Sub SwapPlus()
         Dim i As Int16 = lstZmanim.SelectedIndex
         ' The last row cannot move down, so it beeps instead.
-        If i >= (DtZmanim.Rows.Count - 1) Then
+        If i < 0 OrElse i >= (DtZmanim.Rows.Count - 1) Then
             Beep()
             Exit Sub
         End If
@@ -273,7 +279,7 @@ Partial Public Class FrmEditZmanimTable
     End Sub
 
     Private Sub txtZmanName_KeyUp(sender As Object, e As KeyEventArgs) Handles txtZmanName.KeyUp
-        If txtZmanName.Focused Then
+        If txtZmanName.Focused AndAlso lstZmanim.SelectedIndex >= 0 Then
             ' AcceptChanges sets the current row back to Unchanged after each key, so its edits no
             ' longer show as pending.
             DtZmanim.Rows(lstZmanim.SelectedIndex).AcceptChanges()
@@ -349,7 +355,7 @@ Partial Public Class FrmEditZmanimTable
     Private Sub chkFrom_1_to_7_MouseUp(sender As Object, e As MouseEventArgs) Handles chkFrom_1_to_7.MouseUp
         UpdateOtherRecords("From_1_to_7", chkFrom_1_to_7.Checked)
         ' Spreads the flag, then sets the current row back to Unchanged.
-        DtZmanim.Rows(lstZmanim.SelectedIndex).AcceptChanges()
+        If lstZmanim.SelectedIndex >= 0 Then DtZmanim.Rows(lstZmanim.SelectedIndex).AcceptChanges()
     End Sub
 
 
