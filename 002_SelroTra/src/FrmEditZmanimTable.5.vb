@@ -51,13 +51,13 @@ Partial Public Class FrmEditZmanimTable
 
     Private Sub chkDisplay_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles chkDisplay.MouseUp
         ' Uses the list's selected index as the table row index, so the list order must match
-        ' DtZmanim's rows. -1 fails.
-        DtZmanim.Rows(lstZmanim.SelectedIndex).AcceptChanges()
+        ' DtZmanim's rows.
+        If lstZmanim.SelectedIndex >= 0 Then DtZmanim.Rows(lstZmanim.SelectedIndex).AcceptChanges()
 
     End Sub
 
     Private Sub chkFilterByRealZman_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles chkFilterByRealZman.MouseUp
-        DtZmanim.Rows(lstZmanim.SelectedIndex).AcceptChanges()
+        If lstZmanim.SelectedIndex >= 0 Then DtZmanim.Rows(lstZmanim.SelectedIndex).AcceptChanges()
     End Sub
 
     ''' <summary>
@@ -65,12 +65,12 @@ Partial Public Class FrmEditZmanimTable
     ''' </summary>
     Private Sub txtComments_MouseLeave(sender As Object, e As EventArgs) Handles txtComments.MouseLeave
         ' ToString turns a DBNull comment into "", so an empty box matches a null field.
-        If txtComments.Text <> DtZmanim.Rows(lstZmanim.SelectedIndex)("Comments").ToString Then DtZmanim.Rows(lstZmanim.SelectedIndex).AcceptChanges()
+        If lstZmanim.SelectedIndex >= 0 AndAlso txtComments.Text <> DtZmanim.Rows(lstZmanim.SelectedIndex)("Comments").ToString Then DtZmanim.Rows(lstZmanim.SelectedIndex).AcceptChanges()
     End Sub
 
 
     Private Sub txtText_KeyUp(sender As Object, e As KeyEventArgs) Handles txtText.KeyUp
-        If txtZmanName.Focused Then DtZmanim.Rows(lstZmanim.SelectedIndex).AcceptChanges()
+        If txtText.Focused AndAlso lstZmanim.SelectedIndex >= 0 Then DtZmanim.Rows(lstZmanim.SelectedIndex).AcceptChanges()
     End Sub
 
     Public Delegate Sub ChangeMainLocationEventHandler(selLocation As PlaceProperties)
