@@ -155,6 +155,17 @@ Public Class FrmViewOption
         RadioButton91.Tag = "Tzadikim"
         RadioButton92.Tag = "Amood_Yomi_Bably"
         RadioButton93.Tag = "Dirshu_Daf_Yomi_BaHalacha"
+
+        For Each ctp As TabPage In tcViewOption.TabPages
+            For Each it As Object In ctp.Controls
+                If Not it.GetType.ToString = GetType(RadioButton).ToString Then Continue For
+                AddHandler CType(it, RadioButton).CheckedChanged, AddressOf rbnObjCheckedChanged
+            Next
+        Next
+    End Sub
+
+    Private Sub rbnObjCheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+        If sender.Checked AndAlso sender.Focused Then rbnObjMouseUp(sender, Nothing)
     End Sub
 
     Private Sub rbnObjMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
@@ -171,6 +182,7 @@ Public Class FrmViewOption
                 If Not sender.name = it.name Then
                     it.Checked = False
                 Else
+                    it.Checked = True
                     ViewOptionClass = ctp.Tag
                     ViewOptionProperty = (it.tag)
                     ' The choice is written to the editing form at once as "TabTag/RadioTag", e.g.
@@ -435,7 +447,7 @@ Public Class FrmViewOption
                 ' any radio directly on a tab with an empty Tag would be checked, so such radios
                 ' must not keep an empty Tag. Every radio that does not match is cleared, so the
                 ' designer defaults (RadioButton25, 05, 14, 19, 92) never survive Load.
-                If ViewOptionProperty = (it.tag) Then
+                If ViewOptionClass = ctp.Tag AndAlso ViewOptionProperty = (it.tag) Then
                     it.Checked = True
                 Else
                     it.Checked = False
@@ -459,10 +471,9 @@ Public Class FrmViewOption
     Private Sub RadioButton_CheckedChanged(sender As Object, e As EventArgs) _
       Handles RadioButton01.CheckedChanged, RadioButton02.CheckedChanged, RadioButton25.CheckedChanged, RadioButton30.CheckedChanged, RadioButton29.CheckedChanged, RadioButton28.CheckedChanged, RadioButton27.CheckedChanged, RadioButton26.CheckedChanged, RadioButton45.CheckedChanged, RadioButton46.CheckedChanged, RadioButton67.CheckedChanged, RadioButton66.CheckedChanged, RadioButton37.CheckedChanged, RadioButton74.CheckedChanged, RadioButton73.CheckedChanged
 
-        Dim nName = sender.name
         ' Only the quarter-hour formats (¼ ½ ¾ and 15 30 45, in 12h and 24h) take a rounding rule.
         ' Any other time format disables pnlRound.
-        If nName = RadioButton45.Name OrElse nName = RadioButton46.Name OrElse nName = RadioButton66.Name OrElse nName = RadioButton67.Name Then
+        If RadioButton45.Checked OrElse RadioButton46.Checked OrElse RadioButton66.Checked OrElse RadioButton67.Checked Then
             pnlRound.Enabled = True
         Else
             pnlRound.Enabled = False
