@@ -32,7 +32,7 @@ Public Class UcHebGreDatePicker
             prShowTime = dtp1.Visible
         End Get
         Set(ByVal Value As Boolean)
-            dtp1.Enabled = Value
+            dtp1.Visible = Value
         End Set
     End Property
 
@@ -150,6 +150,10 @@ Public Class UcHebGreDatePicker
             CmbShabatNameReset()
             lastHyear = Hyear
             CmbHmonthReset()
+            Try
+                CmbHmonth.SelectedIndex = Hmonth - 1
+            Catch ex As Exception
+            End Try
         End If
         CmbShabatName.SelectedIndex = NumWeeks - 1
     End Sub
@@ -295,10 +299,12 @@ Public Class UcHebGreDatePicker
                 Case 29
                     If CmbHday.Items.Count = 30 Then CmbHday.Items.RemoveAt(29)
                 Case 30
-                    If InterfaceLanguage = 1 Or InterfaceLanguage = 5 Then
-                        CmbHday.Items.Add("ל")
-                    Else
-                        CmbHday.Items.Add("30")
+                    If CmbHday.Items.Count < 30 Then
+                        If InterfaceLanguage = 1 Or InterfaceLanguage = 5 Then
+                            CmbHday.Items.Add("ל")
+                        Else
+                            CmbHday.Items.Add("30")
+                        End If
                     End If
             End Select
             HDTNJD(myJD, ML.nTimeZone, ML.nSummer, Hyear, Hmonth, Hday, Hrs)
@@ -388,7 +394,9 @@ Public Class UcHebGreDatePicker
     Private Sub CmbLyear_KeyDown(sender As Object, e As KeyEventArgs) Handles CmbLyear.KeyDown
         ' Enter takes the typed year without checking NoEvents.
         If e.KeyCode = Keys.Enter Then
-            Lyear = CmbLyear.Text
+            Dim y As Short
+            If Not Short.TryParse(CmbLyear.Text, y) Then Exit Sub
+            Lyear = y
             ModCivilDate.LDTNJD(myJD, ML.nTimeZone, ML.nSummer, Lyear, Lmonth, Lday, Hrs)
             aaRefresh(myJD)
         End If
