@@ -9,6 +9,7 @@ Friend Class frmCreate_Real_Sunrise_Set_Data
     Private SunriseSetFilename As String
     Private TableChanged As Boolean
     Private NoEvents As Boolean
+    Private PasteFailed As Boolean
     Private NumPerAzimuth As Integer
     Private MaxIndex, MinIndex As Integer
     Public frmSunMode As String
@@ -46,7 +47,7 @@ Friend Class frmCreate_Real_Sunrise_Set_Data
 
         RefreshBinding()
         UpdateTitle()
-        tsbOK.Enabled = True
+        tsbOK.Enabled = tscbSelectYear.Text <> "None"
 
     End Sub
 
@@ -54,10 +55,12 @@ Friend Class frmCreate_Real_Sunrise_Set_Data
         Paste_Sub()
     End Sub
     Private Sub Paste_Sub()
+        PasteFailed = False
         TabControl1.SelectedTab = TabPage1
         ' Lets the grid tab paint before the parse starts.
         Application.DoEvents()
         If tscbSelectYear.Text = "None" Then
+            PasteFailed = True
             MsgBox("Select Year")
         Else
             Dim Hyear As Int16 = Val(tscbSelectYear.Text)
@@ -69,6 +72,8 @@ Friend Class frmCreate_Real_Sunrise_Set_Data
                 tsbSave.Enabled = True
 
             Catch ex As Exception
+                PasteFailed = True
+                MsgBox(ex.Message)
             End Try
         End If
     End Sub
@@ -107,6 +112,7 @@ Friend Class frmCreate_Real_Sunrise_Set_Data
                     Case cLanguage.English
                         MsgBox("Explore Website. Press ^A ^C  and try to paste again.")
                 End Select
+                PasteFailed = True
                 Exit Sub
             End If
 
@@ -177,6 +183,7 @@ Friend Class frmCreate_Real_Sunrise_Set_Data
             End With
 
         Else
+            PasteFailed = True
             MsgBox("No text")
         End If
     End Sub
@@ -256,8 +263,8 @@ Friend Class frmCreate_Real_Sunrise_Set_Data
 
     End Sub
     Private Sub RefreshBinding()
-        ' Each call adds another pair of handlers to the current table, so one row change then
-        ' runs the handlers once per call made.
+        RemoveHandler DtSunRiseOrSetData.RowChanged, AddressOf OnRowChanged
+        RemoveHandler DtSunRiseOrSetData.RowDeleted, AddressOf OnRowDeleted
         AddHandler DtSunRiseOrSetData.RowChanged, AddressOf OnRowChanged
         AddHandler DtSunRiseOrSetData.RowDeleted, AddressOf OnRowDeleted
         dg1.DataSource = DtSunRiseOrSetData
@@ -321,10 +328,11 @@ Friend Class frmCreate_Real_Sunrise_Set_Data
 
     Private Sub BtnSave_Click(sender As System.Object, e As System.EventArgs) Handles tsbSave.Click
         ' Saving always re-reads the browser page. Select all and copy fill the clipboard, and
-        ' Paste_Sub rebuilds the table from it before writing. A failed parse is silent, so
-        ' whatever the table then holds is written.
+        ' Paste_Sub rebuilds the table from it before writing. A failed parse is reported and
+        ' nothing is written.
         Copy_Sub()
         Paste_Sub()
+        If PasteFailed Then Exit Sub
         Try
 
             Sunrise_set_File_Save_Or_Open(LuchotChayPath & SunriseSetFilename, OpenMode.Output)
