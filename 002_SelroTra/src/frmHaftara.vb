@@ -17,9 +17,9 @@ Public Class frmHaftara
             myHaftara = CStr(value)
             ' Setting Checked raises CheckedChanged, which rebuilds myHaftara from the controls'
             ' current state.
+            chkWithPsukim.Checked = myHaftara.Contains("Psukim")
             rbnShabat_Haftara.Checked = myHaftara.Contains("Shabat_Haftara")
             rbnDaily_Haftara.Checked = myHaftara.Contains("Daily_Haftara")
-            chkWithPsukim.Checked = myHaftara.Contains("Psukim")
         End Set
     End Property
 
