@@ -57,7 +57,7 @@ Partial Public Class frmOptions
             prs.StartInfo.FileName = MainPath & "IxriVo.pdf"
             prs.Start()
         Catch ex As Exception
-            prs.Kill()
+            MsgBox(ex.Message)
         End Try
     End Sub
     Private Sub btnIxriVoWebSite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click, btnIxriVoWebSite.Click
