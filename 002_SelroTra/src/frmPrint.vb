@@ -24,7 +24,7 @@ Public Class frmPrint
         Next
         tscmbPrinters.Text = My.Settings.SelPrinterName
 
-        With PrintDocument1.PrinterSettings.DefaultPageSettings
+        With PrintDocument1.DefaultPageSettings
             .PaperSize = My.Settings.MyPaperSize
             .Landscape = My.Settings.MyLandscape
             ' The saved printer is used only if it is still installed; otherwise the system
@@ -37,7 +37,7 @@ Public Class frmPrint
         End With
         ' The preview reads its page settings from its document, so they are copied here to show
         ' the saved paper and orientation.
-        ppc1.Document.DefaultPageSettings = PrintDocument1.PrinterSettings.DefaultPageSettings
+        ppc1.Document.DefaultPageSettings = PrintDocument1.DefaultPageSettings
         RefreshPreview()
 
     End Sub
@@ -104,7 +104,7 @@ Public Class frmPrint
 
         ' The whole table goes on one page. PaperSize is in hundredths of an inch, the same unit
         ' the printer Graphics uses, so the centring arithmetic matches.
-        DrawPage(e.Graphics, "PrintDocument1", PrintDocument1.PrinterSettings.DefaultPageSettings.PaperSize)
+        DrawPage(e.Graphics, "PrintDocument1", PrintDocument1.DefaultPageSettings.PaperSize)
         e.HasMorePages = False
 
     End Sub
@@ -305,7 +305,9 @@ Public Class frmPrint
         'Draw Signature
         X3 = D(D.Length - 1) + CellMargin
         ' The footer sits just below the grid, at 70% of the table font size.
-        Gr.DrawString("נדפס ע״י תוכנת חזון שמים" + vbCrLf + "www.calendar-tables.example", New Font(F1.Name, F1.Size * 0.7), Brushes.Black, ColCeneter, X3, TextFormat)
+        Using FSig As New Font(F1.Name, F1.Size * 0.7)
+            Gr.DrawString("נדפס ע״י תוכנת חזון שמים" + vbCrLf + "www.calendar-tables.example", FSig, Brushes.Black, ColCeneter, X3, TextFormat)
+        End Using
 
         For I = 0 To T - 1
             Dim ColHeader As String = ""
@@ -331,6 +333,11 @@ Public Class frmPrint
                 Gr.DrawString(CellText, F1, Brushes.Black, D1(I) + HalfWidth, D(J + 1) + CellMargin, TextFormat)
             Next
         Next
+
+        F1.Dispose()
+        F2.Dispose()
+        Pn.Dispose()
+        TextFormat.Dispose()
 
     End Sub
 
@@ -361,8 +368,8 @@ Public Class frmPrint
         My.Settings.MyLandscape = False
         ' Both the setting and the page settings change, because DrawPage centres by the setting
         ' while the page shape comes from the page settings.
-        PrintDocument1.PrinterSettings.DefaultPageSettings.Landscape = My.Settings.MyLandscape
-        ppc1.Document.DefaultPageSettings = PrintDocument1.PrinterSettings.DefaultPageSettings
+        PrintDocument1.DefaultPageSettings.Landscape = My.Settings.MyLandscape
+        ppc1.Document.DefaultPageSettings = PrintDocument1.DefaultPageSettings
         RefreshPreview()
 
     End Sub
@@ -370,8 +377,8 @@ Public Class frmPrint
     Private Sub tsbLandscape_Click(sender As Object, e As EventArgs) Handles tsbLandscape.Click
 
         My.Settings.MyLandscape = True
-        PrintDocument1.PrinterSettings.DefaultPageSettings.Landscape = My.Settings.MyLandscape
-        ppc1.Document.DefaultPageSettings = PrintDocument1.PrinterSettings.DefaultPageSettings
+        PrintDocument1.DefaultPageSettings.Landscape = My.Settings.MyLandscape
+        ppc1.Document.DefaultPageSettings = PrintDocument1.DefaultPageSettings
         RefreshPreview()
 
     End Sub
