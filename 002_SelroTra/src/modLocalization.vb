@@ -47,11 +47,14 @@ Module ModLocalization
                             Catch ex As Exception
                             End Try
                         End If
-                        If L(0).Substring(0, 3) = "grp" Or L(0).Substring(0, 3) = "pnl" Then MyForm.Controls(L(0)).Controls(L(1)).Text = T
-                        If L(0).Substring(0, 3) = "tst" Then
-                            Dim C As ToolStrip = MyForm.Controls(L(0))
-                            C.Items.Item(L(1)).Text = T
-                        End If
+                        Try
+                            If L(0).Substring(0, 3) = "grp" Or L(0).Substring(0, 3) = "pnl" Then MyForm.Controls(L(0)).Controls(L(1)).Text = T
+                            If L(0).Substring(0, 3) = "tst" Then
+                                Dim C As ToolStrip = MyForm.Controls(L(0))
+                                C.Items.Item(L(1)).Text = T
+                            End If
+                        Catch ex As Exception
+                        End Try
                     Case 2
                         If L(0) = "MenuStrip1" Then
                             Try
@@ -65,7 +68,7 @@ Module ModLocalization
                         ' At three segments only pnl roots are handled. Inside them, grp or pnl
                         ' children are walked one level deeper, and tst children have their items
                         ' set.
-                        If L(0).Substring(0, 3) = "pnl" Then
+                        If L(0).StartsWith("pnl") Then
                             Try
                                 If L(1).Substring(0, 3) = "grp" Or L(1).Substring(0, 3) = "pnl" Then MyForm.Controls(L(0)).Controls(L(1)).Controls(L(2)).Text = T
                                 If L(1).Substring(0, 3) = "tst" Then
@@ -88,49 +91,52 @@ Module ModLocalization
     Public Sub WriteObjectsText(MyForm As Form)
         ' The file is named after the form, with no extension, and is overwritten on each call.
         FileOpen(5, MainPath & "FixedTexts/" & MyForm.Name, OpenMode.Output)
-        Print(5, MyForm.Name & vbTab & MyForm.Text & vbCrLf)
-        For Each item In MyForm.Controls
-            Print(5, item.Name & vbTab & item.Text & vbCrLf)
-            If item.name = "MenuStrip1" Then
-                Dim MS As MenuStrip = item
-                For Each MI As ToolStripMenuItem In MS.Items
-                    Print(5, MI.Name & vbTab & MI.Text & vbCrLf)
-                    Try
-                        For Each cont In MI.DropDownItems
-                            Print(5, cont.Name & vbTab & cont.Text & vbCrLf)
-                        Next
-                    Catch ex As Exception
-
-                    End Try
-
-                Next
-
-            Else
-                Try
-                    For Each cnt1 In item.Controls
-                        Print(5, cnt1.Name & vbTab & cnt1.Text & vbCrLf)
+        Try
+            Print(5, MyForm.Name & vbTab & MyForm.Text & vbCrLf)
+            For Each item In MyForm.Controls
+                Print(5, item.Name & vbTab & item.Text & vbCrLf)
+                If item.name = "MenuStrip1" Then
+                    Dim MS As MenuStrip = item
+                    For Each MI As ToolStripMenuItem In MS.Items
+                        Print(5, MI.Name & vbTab & MI.Text & vbCrLf)
                         Try
-                            For Each cnt2 In cnt1.Controls
-                                Print(5, cnt2.Name & vbTab & cnt2.Text & vbCrLf)
-                                Try
-                                    For Each cnt3 In cnt2.Controls
-                                        Print(5, cnt3.Name & vbTab & cnt3.Text & vbCrLf)
-                                    Next
-                                Catch ex As Exception
-
-                                End Try
+                            For Each cont In MI.DropDownItems
+                                Print(5, cont.Name & vbTab & cont.Text & vbCrLf)
                             Next
                         Catch ex As Exception
 
                         End Try
 
                     Next
-                Catch ex As Exception
 
-                End Try
-            End If
-        Next
-        FileClose(5)
+                Else
+                    Try
+                        For Each cnt1 In item.Controls
+                            Print(5, cnt1.Name & vbTab & cnt1.Text & vbCrLf)
+                            Try
+                                For Each cnt2 In cnt1.Controls
+                                    Print(5, cnt2.Name & vbTab & cnt2.Text & vbCrLf)
+                                    Try
+                                        For Each cnt3 In cnt2.Controls
+                                            Print(5, cnt3.Name & vbTab & cnt3.Text & vbCrLf)
+                                        Next
+                                    Catch ex As Exception
+
+                                    End Try
+                                Next
+                            Catch ex As Exception
+
+                            End Try
+
+                        Next
+                    Catch ex As Exception
+
+                    End Try
+                End If
+            Next
+        Finally
+            FileClose(5)
+        End Try
     End Sub
     ''' <summary>
     ''' Returns ObjectText, or "" if it is blank, when no row's key matches, or when the matching
