@@ -129,34 +129,37 @@ Public Class ucBtn
         RaiseEvent btn_Click(Me.Name)
 	End Sub
 	Private Sub me_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-		Dim sf As New System.Drawing.StringFormat
-		If Me.RightToLeft = Windows.Forms.RightToLeft.Yes Then
-			sf.FormatFlags = System.Drawing.StringFormatFlags.DirectionRightToLeft
-		Else
-			sf.FormatFlags = 0
-		End If
-        Dim textxy As Single
-        Select Case myTextAlign
-            Case ContentAlignment.BottomLeft, ContentAlignment.MiddleLeft, ContentAlignment.TopLeft
-                sf.Alignment = StringAlignment.Near
-                ' Left and right alignment keep a 4 pixel margin from the edge.
-                textxy = 4
-            Case ContentAlignment.BottomCenter, ContentAlignment.MiddleCenter, ContentAlignment.TopCenter
-                ' With Center alignment the text is centred on this point, so a width of 100 puts
-                ' it at x = 50.
-                textxy = sender.width / 2
-                sf.Alignment = StringAlignment.Center
-            Case ContentAlignment.BottomRight, ContentAlignment.MiddleRight, ContentAlignment.TopRight
-                sf.Alignment = StringAlignment.Far
-                textxy = sender.width - 4
-        End Select
-		' Only the horizontal part of myTextAlign is used; the caption is always vertically
-		' centred and raised one pixel. For a height of 30 and an "A" 15 high this gives (30 - 15)
-		' / 2 - 1 = 6.5, which New Point rounds to 6.
-		Dim textheight As Single = (Me.Height - e.Graphics.MeasureString("A", Me.Font).Height)
-		textheight = textheight / 2
-		textheight = textheight - 1
-		e.Graphics.DrawString(Text, Me.Font, New SolidBrush(Me.ForeColor), New Point(textxy, textheight), sf)
+		Using sf As New System.Drawing.StringFormat
+			If Me.RightToLeft = Windows.Forms.RightToLeft.Yes Then
+				sf.FormatFlags = System.Drawing.StringFormatFlags.DirectionRightToLeft
+			Else
+				sf.FormatFlags = 0
+			End If
+            Dim textxy As Single
+            Select Case myTextAlign
+                Case ContentAlignment.BottomLeft, ContentAlignment.MiddleLeft, ContentAlignment.TopLeft
+                    sf.Alignment = StringAlignment.Near
+                    ' Left and right alignment keep a 4 pixel margin from the edge.
+                    textxy = 4
+                Case ContentAlignment.BottomCenter, ContentAlignment.MiddleCenter, ContentAlignment.TopCenter
+                    ' With Center alignment the text is centred on this point, so a width of 100 puts
+                    ' it at x = 50.
+                    textxy = sender.width / 2
+                    sf.Alignment = StringAlignment.Center
+                Case ContentAlignment.BottomRight, ContentAlignment.MiddleRight, ContentAlignment.TopRight
+                    sf.Alignment = StringAlignment.Far
+                    textxy = sender.width - 4
+            End Select
+			' Only the horizontal part of myTextAlign is used; the caption is always vertically
+			' centred and raised one pixel. For a height of 30 and an "A" 15 high this gives (30 - 15)
+			' / 2 - 1 = 6.5, which New Point rounds to 6.
+			Dim textheight As Single = (Me.Height - e.Graphics.MeasureString("A", Me.Font).Height)
+			textheight = textheight / 2
+			textheight = textheight - 1
+			Using br As New SolidBrush(Me.ForeColor)
+				e.Graphics.DrawString(Text, Me.Font, br, New Point(textxy, textheight), sf)
+			End Using
+		End Using
 	End Sub
 	Private Sub ucBtn_RightToLeftChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.RightToLeftChanged
 		Me.Refresh()
