@@ -312,7 +312,6 @@ Public Class ucDailyCal
         With My.Settings
             .Daily_Table_Width = Me.splcTabCal.SplitterDistance
             .Daily_Calendar_Height = Me.splcCalDayName.SplitterDistance
-            frmMain.Text = .Daily_Table_Width
             .Save()
 
         End With
