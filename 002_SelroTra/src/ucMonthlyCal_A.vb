@@ -17,6 +17,7 @@ Public Class ucMonthlyCal_A
     Private myShabat_Chag_BackColor As Color
     Private myShabat_Chag_ForeColor As Color
     Private myFont As Font = New Font("Tahoma", 12)
+    Private myMonthNameFont As Font
     Private myCalendarType As String = "Hebrew" '"Hebrew", "Civil"
     Private myRightToLeft As String = "RightToLeft" '"RightToLeft", "LeftToRight
     Private myChool As Boolean = False
@@ -211,8 +212,8 @@ Public Class ucMonthlyCal_A
         Dim percent_height As Single = 0.04
         If vFontSize > Me.Height * percent_height Then vFontSize = Me.Height * percent_height
         If vFontSize < 3 Then vFontSize = 3
+        If vFontSize > 20 Then vFontSize = 20
         Dim fnt = New Font(vFontName, vFontSize, FontStyle.Regular)
-        If fnt.Size > 20 Then fnt = New Font(myFont.Name, 20)
 
         lblCivilMonth.Font = fnt
         lblHebMonth.Font = fnt
@@ -220,6 +221,8 @@ Public Class ucMonthlyCal_A
         For Index = 0 To 6
             Me.Controls("lbl" & (Index + 1).ToString).Font = fnt
         Next
+        If myMonthNameFont IsNot Nothing Then myMonthNameFont.Dispose()
+        myMonthNameFont = fnt
     End Sub
 
     Public Property conRightToLeft() As String
@@ -485,8 +488,8 @@ Public Class ucMonthlyCal_A
 
             End With
         Next OneDayColumn
-        pnlMonth.Left = lbl7.Left
-        pnlMonth.Width = lbl1.Right - lbl7.Left
+        pnlMonth.Left = Math.Min(lbl1.Left, lbl7.Left)
+        pnlMonth.Width = Math.Max(lbl1.Right, lbl7.Right) - pnlMonth.Left
 
         For OneDayColumn As Int16 = 0 To 6
             Dim lbl_wday As Label = Controls("lbl" & (OneDayColumn + 1).ToString)
@@ -736,6 +739,7 @@ Public Class ucMonthlyCal_A
 
             ' This is the inverse of the year + 3760 mapping used when filling cmbLyear.
             CivilDate.Year = CType((cmbLyear.SelectedIndex - 3760), Int16)
+            If CivilDate.Day > MonthDays(CivilDate.Year, CivilDate.Month) Then CivilDate.Day = MonthDays(CivilDate.Year, CivilDate.Month)
 
             RaiseEvent CivilDate_Changed(CivilDate, Me.Name)
         End If
@@ -751,6 +755,7 @@ Public Class ucMonthlyCal_A
             Dim CivilDate = MyCivilDate
 
             CivilDate.Month = cmbLmonth.SelectedIndex + 1
+            If CivilDate.Day > MonthDays(CivilDate.Year, CivilDate.Month) Then CivilDate.Day = MonthDays(CivilDate.Year, CivilDate.Month)
             RaiseEvent CivilDate_Changed(CivilDate, Me.Name)
         End If
     End Sub
