@@ -236,6 +236,7 @@ Partial Public Class ucOneDay
             Dim bm As New Bitmap(Width, Height)
             Dim gr As Graphics = Graphics.FromImage(bm)
             PaintMe(gr, sHebDay, sDescription, bIsChagOrShabat)
+            gr.Dispose()
             Return bm
         End Get
     End Property
@@ -479,7 +480,10 @@ Partial Public Class ucOneDay
             TextFontStyle = FontStyle.Regular
         End If
 
-        Dim TextSize As SizeF = grObj.MeasureString(Txt, New Font(FontName, MaxFontSize, TextFontStyle))
+        Dim TextSize As SizeF
+        Using mfont As New Font(FontName, MaxFontSize, TextFontStyle)
+            TextSize = grObj.MeasureString(Txt, mfont)
+        End Using
 
         Dim NewFontSize As Single
         Dim NewFontSize1 As Single
@@ -528,7 +532,13 @@ Partial Public Class ucOneDay
         End Select
         ' Text whose clamped size is 6 points or less is not drawn at all, unless max-letter mode
         ' is on. Very small cells therefore lose labels silently.
-        If dfont.Size > 6 Or myIsMaxLetterSize = True Then grObj.DrawString(Txt, dfont, New SolidBrush(SelForeColor), XDraw, YDraw, strform)
+        If dfont.Size > 6 Or myIsMaxLetterSize = True Then
+            Using br As New SolidBrush(SelForeColor)
+                grObj.DrawString(Txt, dfont, br, XDraw, YDraw, strform)
+            End Using
+        End If
+        dfont.Dispose()
+        strform.Dispose()
     End Sub
     Private Function CheckMinMax(ByVal NewFontSize As Single, ByVal MinFontSize As Single, ByVal MaxFontSize As Single) As Single
         If NewFontSize > MaxFontSize Then Return MaxFontSize
@@ -629,6 +639,7 @@ Partial Public Class ucOneDay
 
             LeftPos = RctEngMonth.X
             Gr.DrawLine(pen1, LeftPos, 0, LeftPos, HeightPanel)
+            pen1.Dispose()
 
 
         End If
@@ -668,7 +679,7 @@ Partial Public Class ucOneDay
                     ' pieces are drawn, so longer names are cut.
                     Description = Description.Replace("פרשת ", "")
                     Description = Description.Replace(" ", vbNewLine)
-                    Dim Ds() As String = Description.Split(vbNewLine)
+                    Dim Ds() As String = Description.Split(New String() {vbNewLine}, StringSplitOptions.None)
                     DrawTextOnRectangle(Gr, RctDescription, Ds(0), 3, 30, Font.Name, False, ContentAlignment.TopCenter, False, ForeColor)
                     RctDescription.Y = RctDescription.Y - RctDescription.Height * 0.15
                     If Ds.Length > 1 Then
