@@ -667,8 +667,10 @@ Public Class ucTables
                 Next
             Next
 
-            Clipboard.SetText(str)
-            Beep()
+            If str <> "" Then
+                Clipboard.SetText(str)
+                Beep()
+            End If
         End With
 
 
