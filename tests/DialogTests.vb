@@ -125,4 +125,19 @@ Public Class DialogTests
                        Assert.Equal(2, Editor.lstZmanim.SelectedIndex)
                    End Sub)
     End Sub
+
+    <Fact>
+    Public Sub TodayAndTomorrowConditionsAreNumberedAlike()
+        WithEditor(Sub(Editor) Assert.Equal(Editor.CmbSpDayToday.Items.Cast(Of Object).ToArray(), Editor.CmbSpDayTomorrow.Items.Cast(Of Object).ToArray()))
+    End Sub
+
+    <Fact>
+    Public Sub HaftaraDialogKeepsTheVersesChoice()
+        Ui.Run(Sub()
+                   Using D As New SelroTra.frmHaftara
+                       D.prHaftara = "Shabat_Haftara Psukim"
+                       Assert.Equal("Shabat_Haftara Psukim", D.prHaftara)
+                   End Using
+               End Sub)
+    End Sub
 End Class

@@ -35,6 +35,18 @@ Public Class GateDataTests
         Assert.Equal({"ירושלים", "Israel", "31.778", "-35.235", "2", "*"}, {Jer("Hebrew"), Jer("Region"), Jer("Latitude"), Jer("Longitude"), Jer("TimeZone"), Jer("Chabad")})
         Assert.Equal({"US", "40.713", "74.006", "-5"}, {NY("Region"), NY("Latitude"), NY("Longitude"), NY("TimeZone")})
         Assert.Equal(G.GetDtLocations().Rows.Count, ModFiles.ConvertTextToDataTable(G.GetDtLocationsString()).Rows.Count)
+        ' A place not in the list is missing each time it is asked for, not the place found before.
+        ModCalculateZmanim.ShowMsgBox = False
+        Try
+            Place(G, "New York", "US")
+            For Round As Integer = 1 To 2
+                Dim Err As Boolean = False, Missing As String = ""
+                Assert.NotEqual("New York", ModCalculateZmanim.NameToLocationProperties("Atlantis", "US", False, G.GetDtLocations(), True, Err, Missing).EngName)
+                Assert.True(Err)
+            Next
+        Finally
+            ModCalculateZmanim.ShowMsgBox = True
+        End Try
     End Sub
 
     <Fact>

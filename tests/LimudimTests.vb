@@ -110,4 +110,10 @@ Public Class LimudimTests
         Assert.Equal("", View("Hebrew/Tzadikim", New Date(2025, 6, 3)))
     End Sub
 
+    <Fact>
+    Public Sub CivilDayViewFollowsThePlacesClock()
+        ' Sunrise in Sydney (UT+10) is the evening before in UT; the view shows the local day.
+        Assert.Equal("17", View("Civil/Day of month", New Date(2025, 1, 17), "", 1, "סידני", "Australasia"))
+    End Sub
+
 End Class

@@ -123,6 +123,20 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
+    Public Sub MonthBarSpansTheWeekLeftToRight()
+        Ui.Run(Sub()
+                   Dim F = Ui.Main()
+                   Dim M = F.ucDailyCal1.ucMonthlyCal1
+                   Try
+                       F.conRightToLeft = "LeftToRight"
+                       Assert.Equal({M.lbl1.Left, M.lbl7.Right}, {M.pnlMonth.Left, M.pnlMonth.Right})
+                   Finally
+                       F.conRightToLeft = "RightToLeft"
+                   End Try
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub StatusLineFollowsTheAutomaticClockAcrossTheYear()
         Ui.Run(Sub()
                    Dim F = Ui.Main()

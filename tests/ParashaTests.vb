@@ -41,6 +41,8 @@ Public Class ParashaTests
         Assert.Equal({"שמואל א טו,ב-לד", "שמואל א טו,א-לד", "ישעיה סו,א-כד"},
                      {HaftaraString(Day(2025, 3, 8), "אשכנזים", False, 1, True), HaftaraString(Day(2025, 3, 8), "ספרדים", False, 1, True),
                       HaftaraString(Day(2024, 11, 2), "אשכנזים", True, 1, True)})
+        ' Leap year 5782: 9 Av is Shabbat, so the fast is on Sunday 10 Av.
+        Assert.Equal({"אין", "צום תשעה באב"}, {HagNameByDate(Day(2022, 8, 6), False), HagNameByDate(Day(2022, 8, 7), False)})
     End Sub
 
     <Fact>
@@ -52,6 +54,8 @@ Public Class ParashaTests
         Assert.Equal({"מפטיר", "בראשית", "ו", "ה", "ו", "ח"}, Dt.Rows(7).ItemArray.Select(Function(x) x.ToString).ToArray())
         Dim Eng As DataTable = Gate1.Keriah_Pereq_Pasuq(Day(2024, 10, 26), True, 2, True, False)
         Assert.Equal({"Bereshit", "1", "1", "2", "3"}, Eng.Rows(0).ItemArray.Skip(1).Select(Function(x) x.ToString).ToArray())
+        ' Shabbat HaChodesh on Rosh Chodesh Nisan 5778: three books, the first named once.
+        Assert.Equal("ספר א' - ויקרא \ ספר ב' - ובראשי חדשיכם \ ספר ג' - החודש (שמות יב,א)", Kriat_Hatora(Day(2018, 3, 17), 7, False, False))
     End Sub
 
     <Fact>
