@@ -128,7 +128,7 @@ Public Module modLuchotChayData
         End With
         dtLuchotChayData.AcceptChanges()
         dvLuchotChayData = dtLuchotChayData.DefaultView
-        dvLuchotChayData.Sort = lcd_Rise_Set + " , " + lcd_Location_Code + " , " + lcd_Region + " , " + lcd_CivilYear + " , " + lcd_CivilMonth + " , " + lcd_CivilDay + " ASC"
+        dvLuchotChayData.Sort = SortDvStr1(lcd_Location_Code)
     End Sub
 
     Sub CreateLocationsCodes()
@@ -146,9 +146,9 @@ Public Module modLuchotChayData
         Return R >= 0
     End Function
 
-    Private Function SortDvStr1() As String
+    Private Function SortDvStr1(Optional LocationColumn As String = lcd_Location) As String
         ' ASC applies only to the last column; the others sort ascending by default.
-        Return lcd_Rise_Set + " , " + lcd_Location + " , " + lcd_Region + " , " + lcd_CivilYear + " , " + lcd_CivilMonth + " , " + lcd_CivilDay + " ASC"
+        Return lcd_Rise_Set + " , " + LocationColumn + " , " + lcd_Region + " , " + lcd_CivilYear + " , " + lcd_CivilMonth + " , " + lcd_CivilDay + " ASC"
     End Function
 
 
