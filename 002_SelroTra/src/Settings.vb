@@ -8,13 +8,14 @@ Namespace My
     Partial Friend NotInheritable Class MySettings
 
         ''' <summary>
-        ''' Mono writes a setting that still holds its default as an empty value, which the next
-        ''' start reads as "" or 0001-01-01 instead of the default. Assigning such a value to itself
-        ''' makes it be written out, as .NET does.
+        ''' Mono writes a setting that still holds its default, or that was not read yet, as an
+        ''' empty value, which the next start reads as "" or 0001-01-01 instead of the default.
+        ''' Assigning each value to itself (reading it fills in the default) makes it be written
+        ''' out, as .NET does.
         ''' </summary>
         Private Sub MySettings_SettingsSaving(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.SettingsSaving
             For Each value As System.Configuration.SettingsPropertyValue In Me.PropertyValues
-                If value.UsingDefaultValue Then value.PropertyValue = value.PropertyValue
+                value.PropertyValue = value.PropertyValue
             Next
         End Sub
     End Class
