@@ -131,6 +131,49 @@ Public Class DialogTests
         WithEditor(Sub(Editor) Assert.Equal(Editor.CmbSpDayToday.Items.Cast(Of Object).ToArray(), Editor.CmbSpDayTomorrow.Items.Cast(Of Object).ToArray()))
     End Sub
 
+    Private Shared Sub StripButton(F As SelroTra.frmMain, Name As String)
+        GetType(SelroTra.frmMain).GetMethod("StripButton_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(F, {Name})
+    End Sub
+
+    <Fact>
+    Public Sub PlacesListMarksTheMainPlaceInAHebrewLikeLanguage()
+        Ui.Run(Sub()
+                   Dim F = Ui.Main()
+                   F.ConInterfaceLanguage = cLanguage.Yiddish
+                   Try
+                       Dim Marked As String = Nothing
+                       Ui.WhenShown(Of SelroTra.FrmLocationsList)(Sub(D)
+                                                                      Marked = D.DG1.CurrentRow.Cells("Hebrew").Value.ToString
+                                                                      D.Close()
+                                                                  End Sub)
+                       StripButton(F, "btnPlaces")
+                       Assert.Equal("ירושלים", Marked)
+                   Finally
+                       F.ConInterfaceLanguage = cLanguage.Hebrew
+                       ' The list's region filter also filters the main window's places.
+                       SelroTra.ModPublics.dvLocations.RowFilter = ""
+                   End Try
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TokachinskiButtonOpensItsOwnTable()
+        Ui.Run(Sub()
+                   Dim F = Ui.Main()
+                   Try
+                       Ui.WhenShown(Of SelroTra.frmOptions)(Sub(D)
+                                                                D.btnOpenTokachinski.PerformClick()
+                                                                D.Close()
+                                                            End Sub)
+                       StripButton(F, "btnOptions")
+                       Assert.Equal("טוקצינסקי.UniZman", F.conZmanimFileName)
+                       Assert.Equal(F.GateToZmanim.ZmanimTable(Gate.M_Tokatzinski).Rows.Count, F.conDtZmanim.Rows.Count)
+                   Finally
+                       F.conZmanimFileName = "רגיל.UniZman"
+                   End Try
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub HaftaraDialogKeepsTheVersesChoice()
         Ui.Run(Sub()

@@ -58,6 +58,8 @@ Public Class GateDataTests
             For Each Z In {"עלות השחר", "זריחה", "סוף זמן ק״ש גר״א", "חצות", "הדלקת נרות", "שקיעה", "צאת הכוכבים"}
                 Assert.Contains(Z, Names)
             Next
+            ' The method's template text is the one its table is read from.
+            Assert.Equal(Names.Length, ModFiles.ConvertTextToDataTable(G.ZmanimTableStr(M)).Rows.Count)
         Next
         Dim Levana = G.ZmanimTable(Gate.M_Levana).Rows.Cast(Of DataRow)().Select(Function(R) R("ViewOption").ToString).ToArray()
         Assert.Equal({"Hebrew/Molad", "Hebrew/Begin Kiddush 3", "Hebrew/Begin Kiddush 7", "Hebrew/End Kiddush", "Hebrew/End Kiddush 15", "Astronomy/Moon Rising", "Astronomy/Moon Setting"}, Levana)
@@ -100,6 +102,18 @@ Public Class GateDataTests
         Finally
             SetLicenceFlag(True)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub SunAndMoonTableGivesTheDaysRisings()
+        Dim G As New Gate("")
+        SetLicenceFlag(True)
+        Dim Labels(99) As String, Checked = Enumerable.Repeat(True, 100).ToArray()
+        Dim Dt = G.CurrentMoonAndSunTable(ModCivilDate.CivilDateToJD(ModCivilDate.CivilDate(2025, 1, 17, 12), 2), Place(G, "Jerusalem", "Israel"), Labels, Checked, 0)
+        Dim Row = Function(Label As String) Dt.Select("Content = '" & Label & "'")(0)("Num2").ToString
+        Assert.InRange(TimeSpan.Parse(Row("Sunrise")).TotalMinutes, 398.97 - 1, 398.97 + 1)
+        ' The Moon, three days past full, rises at night.
+        Assert.InRange(TimeSpan.Parse(Row("Moon rise")).TotalHours, 20, 24)
     End Sub
 
     <Fact>

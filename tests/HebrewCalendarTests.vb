@@ -46,4 +46,15 @@ Public Class HebrewCalendarTests
         Assert.Equal("", ModHebDate.משיב_הרוח(5784, 8, 16, "אשכנז", True))
     End Sub
 
+    <Fact>
+    Public Sub MoladotTableCountsTheHoursFromSixInTheEvening()
+        Ui.SetLicenceFlag(True)
+        Dim JD = ModCivilDate.CivilDateToJD(ModCivilDate.CivilDate(2025, 10, 1, 12), 2)
+        ' Molad Cheshvan 5786: Wednesday, 6 hours 980 parts from six on Tuesday evening, that is 0:54 and 8 parts.
+        Dim Heb = New cContent().Content_Moladot(JD, PlaceDataByNumber(0), 1, False).Rows(1)
+        Assert.Equal({"0", "54", "8"}, {Heb(4).ToString, Heb(5).ToString, Heb(6).ToString})
+        ' Past midnight the English table keeps the weekday.
+        Assert.Equal(WeekDayNameLang(4, 0), New cContent().Content_Moladot(JD, PlaceDataByNumber(0), 0, True).Rows(1)(3))
+    End Sub
+
 End Class

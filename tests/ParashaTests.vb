@@ -67,6 +67,8 @@ Public Class ParashaTests
         ' Monday 12 Tishrei, between Yom Kippur and Sukkot: Vezot HaBeracha; Friday 10 Tevet: the fast's Exodus 32:11.
         Assert.Equal("דברים לג א לג ז", First(2024, 10, 14, False))
         Assert.Equal("שמות לב יא לב יד", First(2025, 1, 10, False))
+        ' Wednesday 21 Tishrei 5785, Hoshana Rabba: the seventh day's portion in Israel, abroad a day behind, the sixth.
+        Assert.Equal({"וביום השביעי (במדבר כט,לב)", "וביום השישי (במדבר כט,כט)"}, {Kriat_Hatora(Day(2024, 10, 23), 4, False, False), Kriat_Hatora(Day(2024, 10, 23), 4, True, False)})
     End Sub
 
 End Class

@@ -153,17 +153,25 @@ Public Class Gate
     End Function
 
     ''' <summary>
-    ''' Chabad_Mechon_Halacha, Nedarim_Plus, GalmeZo2020 and Ashkenazi_Short have no case here, so
-    ''' they return the Ashkenazi text even though ZmanimTable has their own templates.
+    ''' The template text of a method, as ZmanimTable reads it; an unknown name gets the Ashkenazi
+    ''' text.
     ''' </summary>
     Public Function ZmanimTableStr(MethodName As String) As String
 
         Dim dt_str As String
         Select Case MethodName
+            Case M_Chabad_Mechon_Halacha
+                dt_str = My.Resources.res_Zmanim.Chabad_Mechon_Halacha
+            Case M_Nedarim_Plus
+                dt_str = My.Resources.res_Zmanim.Nedarim_Plus
             Case M_Ashkenazi
                 dt_str = My.Resources.res_Zmanim.Ashkenazi
+            Case M_Ashkenazi_Short
+                dt_str = My.Resources.res_Zmanim.Ashkenazi_Short
             Case M_Sefaradi
                 dt_str = My.Resources.res_Zmanim.Sefaradi
+            Case M_GalmeZo2020
+                dt_str = My.Resources.res_Zmanim.galmezo2020
             Case M_Europe
                 dt_str = My.Resources.res_Zmanim.Europe
             Case M_Tokatzinski
@@ -370,6 +378,7 @@ Module modGalmeZoSimple
                 NewRow1(svs_RelativeHours) = "0"
                 NewRow1(svs_Media) = ""
                 NewRow1(svs_WithMedia) = False
+                NewRow1(svs_isNext) = "True"
                 Dt.Rows.Add(NewRow1)
             Next
             .TableName = "GalmeZoSimple"

@@ -32,7 +32,7 @@ Public Module ModFiles
     Public Const Tp_Vidoes = "Vidoes"
     Dim P As String = "٠١٢٣٤٥٦٧٨٩"
     Dim ArrOfDoubleNull() As String = {""}
-    Delegate Sub RowsCopiedEventHandler(ByVal RowIndex As Int16)
+    Delegate Sub RowsCopiedEventHandler(ByVal RowIndex As Int32)
     ''' <summary>
     ''' Raised by ExportDatatableToExcelNew once per data row, with the zero-based row index, before
     ''' that row is added to the text.

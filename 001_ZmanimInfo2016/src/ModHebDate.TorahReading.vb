@@ -228,14 +228,14 @@ Partial Public Module ModHebDate
                         Result &= " (במדבר כט,לב)"
                     End If
                 Else
-                    ' Outside Israel Hoshana Rabba reads the fifth-day portion, matching the
+                    ' Outside Israel Hoshana Rabba reads the sixth-day portion, matching the
                     ' one-day lag used for Chol Hamoed above.
                     If EngLang Then
-                        Result = "Bayom Hachamishi"
-                        Result &= " (Bamidbar 29,26)"
+                        Result = "Bayom Hashishi"
+                        Result &= " (Bamidbar 29,29)"
                     Else
-                        Result = "וביום החמישי"
-                        Result &= " (במדבר כט,כו)"
+                        Result = "וביום השישי"
+                        Result &= " (במדבר כט,כט)"
                     End If
                 End If
                 '--------------------------------------- 

@@ -1307,7 +1307,7 @@ CheckSameName:
                 HourWeird = Hcs
                 ' Moves the molad hour by six: 3 becomes 21 and 20 becomes 14. The Hcs values of
                 ' 12 and up are labelled day, the rest night.
-                If Hcs <= 6 Then
+                If Hcs < 6 Then
                     HourWeird = Hcs + 18
                 Else
                     HourWeird = Hcs - 6
@@ -2103,7 +2103,8 @@ CheckSameName:
         Dim NJD_j As Double
         Dim HD As Hebrew_Date, Sofbisan As Date
 
-        Dim Bimper As Int16 = InputBox("Input Hyear!", , 5777)
+        Dim Bimper As Int16 = Val(InputBox("Input Hyear!", , 5777))
+        If Bimper = 0 Then Exit Sub
         If SignYear(Bimper) = "מעוברת" Then
             Z_Brates = 384
         End If

@@ -496,10 +496,12 @@ Module modKiddush
         RealMolad = Molad(ET, "Molad") - DeltaT(ET0) / (24 * 3600)
         'Moon and sun setting data.................
         UTsunset = Set_Rise_JD(ET0, TP, "Sun", -0.833, "Setting", "Nearest")
+        UTsunrise = Set_Rise_JD(ET0, TP, "Sun", -0.833, "Rising", "Nearest")
         ' Standard moonset altitude is 0.7275 times the parallax less 0.5667 degrees (34
         ' arcminutes). The Sun's -0.833 above is 50 arcminutes; the geometric sunset below uses 0.
         Dim H0m As Double = 0.7275 * MoonParallax(ET, TP) - 0.5667
         UTmoonset = Set_Rise_JD(ET0, TP, "Moon", H0m, "Setting", "Nearest")
+        UTmoonrise = Set_Rise_JD(ET0, TP, "Moon", H0m, "Rising", "Nearest")
         Dim LAGtz2 As Single = CSng((UTmoonset - UTsunset) * 24 * 60)
         ' The best time is sunset plus 4/9 of the lag, and only for a lag strictly between 0 and
         ' 120 minutes; otherwise 1.0E+89 marks none. Sunset 18:00 and moonset 18:45 give 18:20.

@@ -60,10 +60,10 @@ Public Class FrmLocationsList
         Dim sPlaceName As String = ""
 
         Select Case InterfaceLanguage
-            Case cLanguage.Hebrew
+            Case cLanguage.Hebrew, cLanguage.Yiddish
                 Col = "Hebrew"
                 sPlaceName = TP.HebName
-            Case cLanguage.English
+            Case Else
                 Col = "English"
                 sPlaceName = TP.EngName
         End Select

@@ -230,7 +230,7 @@ Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' The four standard files are written anew from the library's templates; any file is then
+    ''' The five standard files are written anew from the library's templates; any file is then
     ''' read again if it is the one in use.
     ''' </summary>
     Public Sub RestoreZmanimSettings(FileName As String)
@@ -240,6 +240,7 @@ Public Class frmMain
             Case "ספרדי.UniZman" : Method = Gate.M_Sefaradi
             Case "אירופאי.UniZman" : Method = Gate.M_Europe
             Case "זמני לבנה.UniZman" : Method = Gate.M_Levana
+            Case "טוקצינסקי.UniZman" : Method = Gate.M_Tokatzinski
         End Select
         If Method <> "" Then
             ZmanimTable_Save_Or_Open(MainPath & dirName_ZmanimTables & FileName, OpenMode.Output, GateToZmanim.ZmanimTable(Method))
@@ -276,7 +277,7 @@ Public Class frmMain
             modRef.dtRef = Create_Ref_Table_From_Local_Resource()
         End If
         ML = PlaceDataByNumber(0)
-        For Each Standard As String In {"רגיל.UniZman", "ספרדי.UniZman", "אירופאי.UniZman", "זמני לבנה.UniZman"}
+        For Each Standard As String In {"רגיל.UniZman", "ספרדי.UniZman", "אירופאי.UniZman", "זמני לבנה.UniZman", "טוקצינסקי.UniZman"}
             If Not IO.File.Exists(MainPath & dirName_ZmanimTables & Standard) Then RestoreZmanimSettings(Standard)
         Next
         conZmanimFileName = My.Settings.ZmanimFileName

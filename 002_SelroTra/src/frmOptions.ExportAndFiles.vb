@@ -377,7 +377,7 @@ Partial Public Class frmOptions
                 Case btnOpenSefardi.Name
                     .conZmanimFileName = "ספרדי.UniZman"
                 Case btnOpenTokachinski.Name
-                    .conZmanimFileName = "אירופאי.UniZman"
+                    .conZmanimFileName = "טוקצינסקי.UniZman"
                 Case btnOpenOtherMetod.Name
                     Dim strZmanimFileName As String = modZmanim.SelectZmanimFilenameShort(.conZmanimFileName, "UniZman", MainPath & "ZmanimTables\")
                     ' An empty result means no file was chosen, so the current table stays.
